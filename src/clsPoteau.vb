@@ -116,7 +116,7 @@ Public Class clsPoteau
         For Each c As Combinaison In General.Combinaisons
             Dim n As Integer = c.Num
             For Each CH As Charge In General.Semel.Chge
-                If c.Charge = CH.Num And c.Type = clsPiedBA.TypeCombinaison.ELU Then
+                If c.Charge = CH.Num And c.Type = LimitState.ELU Then
                     N_plus(n) += CH.N * c.Pond
                     ' A horizontal force adds a moment equal to the force times General.Semel.h.
                     ' Hy feeds Mx and Hx feeds My.
@@ -124,7 +124,7 @@ Public Class clsPoteau
                     My_plus(n) += CH.My * c.Pond + CH.Hx * c.Pond * General.Semel.h
                 End If
 
-                If c.Charge = CH.Num And c.Type = clsPiedBA.TypeCombinaison.ELS Then
+                If c.Charge = CH.Num And c.Type = LimitState.ELS_C Then
                     N_min(n) += CH.N * c.Pond
                     Mx_min(n) += CH.Mx * c.Pond + CH.Hy * c.Pond * General.Semel.h
                     My_min(n) += CH.My * c.Pond + CH.Hx * c.Pond * General.Semel.h

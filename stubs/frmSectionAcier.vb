@@ -1,0 +1,37 @@
+' Stand-in for the outside library Section_Acier, which can't be had here: the section of a set of
+' HA bars, Σ n·π·Ø²/4, for the standard diameters.
+Namespace Section_Acier
+
+    Public Class frmSectionAcier
+        Inherits Form
+
+        Private ReadOnly Diametres As Double() = {6, 8, 10, 12, 14, 16, 20, 25, 32, 40}
+        Private ReadOnly Nombres As New List(Of NumericUpDown)
+        Private ReadOnly LblSection As New Label With {.AutoSize = True}
+
+        Public Sub New()
+            Text = "Section d'une combinaison de barres HA"
+            ClientSize = New Size(260, 30 * Diametres.Length + 50)
+            For i = 0 To Diametres.Length - 1
+                Controls.Add(New Label With {.Text = "HA" & Diametres(i), .Location = New Point(12, 14 + 30 * i), .AutoSize = True})
+                Dim n As New NumericUpDown With {.Location = New Point(80, 10 + 30 * i), .Width = 70, .Maximum = 999}
+                AddHandler n.ValueChanged, AddressOf Calcul_Section
+                Nombres.Add(n)
+                Controls.Add(n)
+            Next
+            LblSection.Location = New Point(12, 20 + 30 * Diametres.Length)
+            Controls.Add(LblSection)
+            Calcul_Section(Nothing, EventArgs.Empty)
+        End Sub
+
+        Private Sub Calcul_Section(ByVal sender As Object, ByVal e As EventArgs)
+            Dim section As Double = 0
+            For i = 0 To Diametres.Length - 1
+                section += Nombres(i).Value * Math.PI * (Diametres(i) / 10) ^ 2 / 4
+            Next
+            LblSection.Text = "Section totale : " & section.ToString("0.00") & " cm²"
+        End Sub
+
+    End Class
+
+End Namespace

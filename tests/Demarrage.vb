@@ -1,0 +1,27 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Le programme travaille dans le dossier courant: chaque test part d'un dossier vide.
+Public Module Dossier
+    Public Function Vide() As String
+        Dim chemin = Path.Combine(Path.GetTempPath(), "semelle_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(chemin)
+        Directory.SetCurrentDirectory(chemin)
+        Return chemin
+    End Function
+End Module
+
+Public Class Demarrage
+    <Fact>
+    Public Sub Le_demarrage_cree_les_dossiers_et_le_fichier_ini_et_ouvre_les_donnees()
+        Dim chemin = Dossier.Vide()
+        Directory.CreateDirectory(Path.Combine(chemin, "Aide"))
+        Dim f As New frmSemelle
+        f.Show()
+        Application.DoEvents()
+        Assert.True(Directory.Exists(Path.Combine(chemin, "Data")))
+        Assert.True(Directory.Exists(Path.Combine(chemin, "Note_de_calcul")))
+        Assert.True(File.Exists(Path.Combine(chemin, "cfg_SemellePieux_EC2.ini")))
+        Assert.IsType(Of frmDonnees)(f.MdiChildren(0))
+        f.Dispose()
+    End Sub
+End Class
