@@ -230,6 +230,7 @@ Partial Class frmSemelle
         '
         'MnuBarreOutils
         '
+        Me.MnuBarreOutils.CheckOnClick = True
         Me.MnuBarreOutils.Checked = True
         Me.MnuBarreOutils.CheckState = System.Windows.Forms.CheckState.Checked
         Me.MnuBarreOutils.Name = "MnuBarreOutils"
@@ -239,6 +240,7 @@ Partial Class frmSemelle
         '
         'MnuBarreEtat
         '
+        Me.MnuBarreEtat.CheckOnClick = True
         Me.MnuBarreEtat.Checked = True
         Me.MnuBarreEtat.CheckState = System.Windows.Forms.CheckState.Checked
         Me.MnuBarreEtat.Name = "MnuBarreEtat"

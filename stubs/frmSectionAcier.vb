@@ -6,7 +6,7 @@ Namespace Section_Acier
         Inherits Form
 
         Private ReadOnly Diametres As Double() = {6, 8, 10, 12, 14, 16, 20, 25, 32, 40}
-        Private ReadOnly Nombres As New List(Of NumericUpDown)
+        Private ReadOnly Nombres As New List(Of TextBox)
         Private ReadOnly LblSection As New Label With {.AutoSize = True}
 
         Public Sub New()
@@ -14,8 +14,8 @@ Namespace Section_Acier
             ClientSize = New Size(260, 30 * Diametres.Length + 50)
             For i = 0 To Diametres.Length - 1
                 Controls.Add(New Label With {.Text = "HA" & Diametres(i), .Location = New Point(12, 14 + 30 * i), .AutoSize = True})
-                Dim n As New NumericUpDown With {.Location = New Point(80, 10 + 30 * i), .Width = 70, .Maximum = 999}
-                AddHandler n.ValueChanged, AddressOf Calcul_Section
+                Dim n As New TextBox With {.Location = New Point(80, 10 + 30 * i), .Width = 70, .Text = "0"}
+                AddHandler n.TextChanged, AddressOf Calcul_Section
                 Nombres.Add(n)
                 Controls.Add(n)
             Next
@@ -27,7 +27,7 @@ Namespace Section_Acier
         Private Sub Calcul_Section(ByVal sender As Object, ByVal e As EventArgs)
             Dim section As Double = 0
             For i = 0 To Diametres.Length - 1
-                section += Nombres(i).Value * Math.PI * (Diametres(i) / 10) ^ 2 / 4
+                section += Val(Nombres(i).Text) * Math.PI * (Diametres(i) / 10) ^ 2 / 4
             Next
             LblSection.Text = "Section totale : " & section.ToString("0.00") & " cm²"
         End Sub
