@@ -14,13 +14,15 @@ Public Class Demarrage
     <Fact>
     Public Sub Le_demarrage_cree_les_dossiers_et_le_fichier_ini_et_ouvre_les_donnees()
         Dim chemin = Dossier.Vide()
-        Directory.CreateDirectory(Path.Combine(chemin, "Aide"))
+        ' Aide.zip fait par la compilation, posé à côté de l'exe comme au premier démarrage
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Aide.zip"), Path.Combine(chemin, "Aide.zip"))
         Dim f As New frmSemelle
         f.Show()
         Application.DoEvents()
         Assert.True(Directory.Exists(Path.Combine(chemin, "Data")))
         Assert.True(Directory.Exists(Path.Combine(chemin, "Note_de_calcul")))
         Assert.True(File.Exists(Path.Combine(chemin, "cfg_SemellePieux_EC2.ini")))
+        Assert.Equal(12, Directory.GetFiles(Path.Combine(chemin, "Aide"), "*.rtf").Length)
         Assert.IsType(Of frmDonnees)(f.MdiChildren(0))
         f.Dispose()
     End Sub
