@@ -381,6 +381,11 @@ Partial Public Class frmFerraillage
             Else
                 ChkT20.Checked = False
             End If
+            If .Ha_Tr(7) = True Then
+                ChkT25.Checked = True
+            Else
+                ChkT25.Checked = False
+            End If
 
             ' The 6 mm longitudinal box is hidden, so Ha_Lg(0) is not shown, although Verification
             ' still reads it.
@@ -475,7 +480,8 @@ Partial Public Class frmFerraillage
                             Rbtn1Pieu2DemiPanier.Enabled = True
                             Rbtn1PieuDemiPanierInf.Enabled = True
                             Rbtn1PieuCadre.Enabled = True
-
+                            TxtEspMax.Text = (.EspMax * 100).ToString("#0")
+                            TxtEspmin.Text = (.Espmin * 100).ToString("#0")
 
                             Select Case .Modele_Arma_1pieu
                                 Case 1
@@ -977,10 +983,10 @@ Partial Public Class frmFerraillage
         General.Gestion_Keypress(e, txtStminCadreEclat, True, True)
     End Sub
 
-    Private Sub TxtEspMax_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtEspMax_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtEspMax.KeyPress
         General.Gestion_Keypress(e, TxtEspMax, True, True)
     End Sub
-    Private Sub TxtEspmin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtEspmin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtEspmin.KeyPress
         General.Gestion_Keypress(e, TxtEspmin, True, True)
     End Sub
 

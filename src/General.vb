@@ -387,6 +387,7 @@ noErr:
                 .Ha_Tr.Add(False) 'Ha 14
                 .Ha_Tr.Add(False) 'Ha 16
                 .Ha_Tr.Add(False) 'Ha 20
+                .Ha_Tr.Add(False) 'Ha 25
             End If
 
         End With

@@ -33,13 +33,18 @@ Partial Public Class frmFerraillage
         Me.Close()
     End Sub
 
+    ' Les boutons de modèle 1 pieu écrivent Semel.Modele_Arma_1pieu dès le clic (pour Affichage):
+    ' la valeur d'ouverture est remise par Annuler.
+    Private Modele_Arma_1pieu_Ouverture As Integer
+
     Private Sub BtnAnnuler_Click(sender As Object, e As EventArgs) Handles BtnAnnuler.Click
         ' Cancel never calls Lecture, so nothing on this form reaches the model.
+        General.Semel.Modele_Arma_1pieu = Modele_Arma_1pieu_Ouverture
         Me.Dispose()
         Me.Close()
     End Sub
 
-    Private Sub frmFerraillage_Load(sender As Object, e As EventArgs)
+    Private Sub frmFerraillage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         '--> suppression de certains onglet pendant la phase de développement
         TC1.TabPages.Remove(TbStockTS)
@@ -49,6 +54,7 @@ Partial Public Class frmFerraillage
         TC1.TabPages.Remove(TbImpose)
 
         'Mise à jour à l'ouverture du formulaire
+        Modele_Arma_1pieu_Ouverture = General.Semel.Modele_Arma_1pieu
         Affichage()
 
     End Sub
