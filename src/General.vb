@@ -218,19 +218,12 @@ noErr:
             tempo = reader.ReadLine
             tempo = reader.ReadLine
             tempo = reader.ReadLine
-            ' LectureGen lowercases the line and splits it on spaces, so only the first word is
-            ' kept, in lower case.
-            LectureGen(tempo, tag)
-            With Aff
-                .Redacteur = tag(1)
-            End With
+            ' Names are taken whole, as the paths, so they keep their case and spaces.
+            Aff.Redacteur = tempo
 
             'lecture ligne 4 à 5
             tempo = reader.ReadLine
-            LectureGen(tempo, tag)
-            With Aff
-                .Chantier = tag(1)
-            End With
+            Aff.Chantier = tempo
 
             'lecture ligne 6 à 7
             tempo = reader.ReadLine
@@ -264,6 +257,41 @@ noErr:
             With Aff
                 .Editeur = tag(1)
             End With
+
+            'lecture ligne 13 à 19
+            tempo = reader.ReadLine
+            With Semel
+                tempo = reader.ReadLine
+                LectureGen(tempo, tag)
+                .debordPieu = tag(1)
+                tempo = reader.ReadLine
+                LectureGen(tempo, tag)
+                .debordPoteau = tag(1)
+                tempo = reader.ReadLine
+                LectureGen(tempo, tag)
+                .enrminInf = tag(1)
+                tempo = reader.ReadLine
+                LectureGen(tempo, tag)
+                .enrminLatSup = tag(1)
+                tempo = reader.ReadLine
+                LectureGen(tempo, tag)
+                .stminConf = tag(1)
+                tempo = reader.ReadLine
+                LectureGen(tempo, tag)
+                .stMaxConf = tag(1)
+            End With
+
+            'lecture ligne 20 à 23
+            tempo = reader.ReadLine
+            tempo = reader.ReadLine
+            LectureGen(tempo, tag)
+            Poto.amorce = tag(1)
+            tempo = reader.ReadLine
+            LectureGen(tempo, tag)
+            Pieu.amorce = tag(1)
+            tempo = reader.ReadLine
+            LectureGen(tempo, tag)
+            Barrette.amorce = tag(1)
 
         Catch ex As Exception
             MessageBox.Show("Erreur lors de la lecture du fichier: " + Environment.NewLine +

@@ -34,7 +34,7 @@ Public Class frmConfig
         Try
             ' The path is built from the current working directory, which may differ from the
             ' program folder.
-            FileName = System.IO.Directory.GetCurrentDirectory().ToString & "\cfg_PoutreBA_EC2.ini"
+            FileName = System.IO.Directory.GetCurrentDirectory().ToString & "\cfg_SemellePieux_EC2.ini"
 
             Lecture(Verif)
 
