@@ -535,10 +535,11 @@ Public Class frmDonnees
             Tv1.Nodes(i).Nodes.Add("Durabilité: ")
 
             With Semel
-                If .XC1 = True Then txt = "XC1 "
-                If .XC2 = True Then txt = "XC2 "
-                If .XC3 = True Then txt = "XC3 "
-                If .XC4 = True Then txt = "XC4 "
+                txt = "classe(s) d'exposition: "
+                If .XC1 = True Then txt = txt + "XC1 "
+                If .XC2 = True Then txt = txt + "XC2 "
+                If .XC3 = True Then txt = txt + "XC3 "
+                If .XC4 = True Then txt = txt + "XC4 "
                 If .XD1 = True Then txt = txt + "XD1 "
                 If .XD2 = True Then txt = txt + "XD2 "
                 If .XD3 = True Then txt = txt + "XD3 "
@@ -552,11 +553,13 @@ Public Class frmDonnees
                 If .XA1 = True Then txt = txt + "XA1 "
                 If .XA2 = True Then txt = txt + "XA2 "
                 If .XA3 = True Then txt = txt + "XA3 "
+                ' Classes and cover go under the durability node, Nodes(1) of "Environnement".
+                Tv1.Nodes(i).Nodes(1).Nodes.Add(txt)
 
                 If .Enrobage = True Then
-                    Tv1.Nodes(i).Nodes(0).Nodes.Add(" enrobages: latéral =" + (.enrLat * 100).ToString("#.0") + "cm")
+                    Tv1.Nodes(i).Nodes(1).Nodes.Add(" enrobages: latéral =" + (.enrLat * 100).ToString("#.0") + "cm")
                 Else
-                    Tv1.Nodes(i).Nodes(0).Nodes.Add(" enrobage calculé à partir de sa classe d'exposition.")
+                    Tv1.Nodes(i).Nodes(1).Nodes.Add(" enrobage calculé à partir de sa classe d'exposition.")
                 End If
             End With
 

@@ -211,23 +211,23 @@ Public Class frmEnvironnement
                 ' Radio buttons are exclusive only inside one container, and each family has its
                 ' own group box. Up to five classes, one per family, can therefore be set
                 ' together; Temp records that at least one was chosen.
-                If RbtnXc1.Checked = True Then .XC1 = True : Temp = True
-                If RbtnXc2.Checked = True Then .XC2 = True : Temp = True
-                If RbtnXc3.Checked = True Then .XC3 = True : Temp = True
-                If RbtnXc4.Checked = True Then .XC4 = True : Temp = True
-                If RbtnXd1.Checked = True Then .XD1 = True : Temp = True
-                If RbtnXd2.Checked = True Then .XD2 = True : Temp = True
-                If RbtnXd3.Checked = True Then .XD3 = True : Temp = True
-                If RbtnXs1.Checked = True Then .XS1 = True : Temp = True
-                If RbtnXs2.Checked = True Then .XS2 = True : Temp = True
-                If RbtnXs3.Checked = True Then .XS3 = True : Temp = True
-                If RbtnXf1.Checked = True Then .XF1 = True : Temp = True
-                If RbtnXf2.Checked = True Then .XF2 = True : Temp = True
-                If RbtnXf3.Checked = True Then .XF3 = True : Temp = True
-                If RbtnXf4.Checked = True Then .XF4 = True : Temp = True
-                If RbtnXa1.Checked = True Then .XA1 = True : Temp = True
-                If RbtnXa2.Checked = True Then .XA2 = True : Temp = True
-                If RbtnXa3.Checked = True Then .XA3 = True : Temp = True
+                .XC1 = RbtnXc1.Checked : If .XC1 Then Temp = True
+                .XC2 = RbtnXc2.Checked : If .XC2 Then Temp = True
+                .XC3 = RbtnXc3.Checked : If .XC3 Then Temp = True
+                .XC4 = RbtnXc4.Checked : If .XC4 Then Temp = True
+                .XD1 = RbtnXd1.Checked : If .XD1 Then Temp = True
+                .XD2 = RbtnXd2.Checked : If .XD2 Then Temp = True
+                .XD3 = RbtnXd3.Checked : If .XD3 Then Temp = True
+                .XS1 = RbtnXs1.Checked : If .XS1 Then Temp = True
+                .XS2 = RbtnXs2.Checked : If .XS2 Then Temp = True
+                .XS3 = RbtnXs3.Checked : If .XS3 Then Temp = True
+                .XF1 = RbtnXf1.Checked : If .XF1 Then Temp = True
+                .XF2 = RbtnXf2.Checked : If .XF2 Then Temp = True
+                .XF3 = RbtnXf3.Checked : If .XF3 Then Temp = True
+                .XF4 = RbtnXf4.Checked : If .XF4 Then Temp = True
+                .XA1 = RbtnXa1.Checked : If .XA1 Then Temp = True
+                .XA2 = RbtnXa2.Checked : If .XA2 Then Temp = True
+                .XA3 = RbtnXa3.Checked : If .XA3 Then Temp = True
                 .Enrobage = False                                       'Semelle enrobée suivant les classes d'exposition
                 ' A missing class fails the check, but the service-life checks below still run, so
                 ' several messages can appear for one OK.

@@ -477,12 +477,27 @@ Public Class frmSemelle
     Private Sub mnuGéométrie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGéométrie.Click
         frmGeom.Close()
         frmGeom.Show()
+        AddHandler frmGeom.Disposed, AddressOf Saisie_Fermee
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the data view gets no Activated when an input form closes (the main window is
+    ''' not activated again, and its tree does not take the focus on a click), so its tree,
+    ''' table and sketch kept the data of before. Each input form redraws it when it is disposed.
+    ''' </summary>
+    Private Sub Saisie_Fermee(ByVal sender As Object, ByVal e As EventArgs)
+        Dim ze As frmDonnees = TryCast(Me.ActiveMdiChild, frmDonnees)
+        If ze Is Nothing Then Exit Sub
+        ze.Affichage_Données()
+        ze.Affichage_Charges()
+        ze.Pb1.Refresh()
     End Sub
 
     Private Sub mnuCharge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharge.Click
         Try
             frmCharge.Close()
             frmCharge.Show()
+            AddHandler frmCharge.Disposed, AddressOf Saisie_Fermee
         Catch ex As Exception
             ' Any exception while opening, including one raised while the form loads, is reported
             ' as missing definitions.
@@ -495,6 +510,7 @@ Public Class frmSemelle
         Try
             frmMateriaux.Close()
             frmMateriaux.Show()
+            AddHandler frmMateriaux.Disposed, AddressOf Saisie_Fermee
         Catch ex As Exception
             MessageBox.Show("Affichage formulaire Matériaux impossible!" + System.Environment.NewLine + _
                             "Définitions manquantes.", "Affichage formulaire Matériaux", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -516,6 +532,7 @@ Public Class frmSemelle
         Try
             frmEnvironnement.Close()
             frmEnvironnement.Show()
+            AddHandler frmEnvironnement.Disposed, AddressOf Saisie_Fermee
         Catch ex As Exception
             MessageBox.Show("Affichage formulaire Environnement impossible!" + System.Environment.NewLine + _
                             "Définitions manquantes.", "Affichage formulaire Environnement", MessageBoxButtons.OK, MessageBoxIcon.Warning)
