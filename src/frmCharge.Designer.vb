@@ -146,7 +146,6 @@ Partial Class frmCharge
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.DgvCharge.DefaultCellStyle = DataGridViewCellStyle2
-        Me.DgvCharge.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
         Me.DgvCharge.Location = New System.Drawing.Point(17, 17)
         Me.DgvCharge.Name = "DgvCharge"
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -206,7 +205,6 @@ Partial Class frmCharge
         Me.DgvComb.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me.DgvComb.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DgvComb.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.C_Charge, Me.C_Pond})
-        Me.DgvComb.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
         Me.DgvComb.Location = New System.Drawing.Point(17, 17)
         Me.DgvComb.Name = "DgvComb"
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter

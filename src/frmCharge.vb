@@ -151,6 +151,11 @@ Public Class frmCharge
             Affichage_Comb(1)
         End If
 
+        ' Posés ici et non dans le designer: sous Mono, l'édition ouverte à la création des tableaux
+        ' (cellule vide refusée par CellValidating) faisait échouer l'ouverture du formulaire.
+        DgvCharge.EditMode = DataGridViewEditMode.EditOnEnter
+        DgvComb.EditMode = DataGridViewEditMode.EditOnEnter
+
     End Sub
 #End Region
     '-------------------------------------------------------------------------------
@@ -959,18 +964,18 @@ Public Class frmCharge
         Dim i As Integer
         Dim Verif As Boolean = True
 
-        i = CInt(lblCombNb.Text)
-        ' The grid is saved under the number held in lblCombNb before the view switches.
+        i = CInt(LblComb.Text)
+        ' The grid is saved under the number of the combination shown before the view switches.
         Lecture_Combinaison(i, Verif)
 
         If Not Verif Then Exit Sub
 
         With Aff
             Aff.Combinaison_ELU_ELS()
-            Total_Combinaison = .ELU
+            Total_Combinaison = CInt(Math.Max(.ELU, .ELScar))
         End With
 
-        ' The new number is one past Aff's ELU count. It has no stored rows until
+        ' The new number is one past the highest ELU or ELS number. It has no stored rows until
         ' Lecture_Combinaison reads it.
         i = Total_Combinaison + 1
         LblComb.Text = i.ToString
@@ -1060,9 +1065,9 @@ Public Class frmCharge
         Dim G_Exploit, G_Neige As Boolean
         G_Exploit = False
         G_Neige = False
-        ' Indexed by Nature - 2: exploitation category A (Nature 2) uses 0.7, category C (Nature
-        ' 4) uses 1.0.
-        Dim _Exploit() As Double = {0.7, 0.7, 1.0, 0.7, 0.7, 0}
+        ' Indexed by Nature - 2, one ψ0 per category A to H (Nature 2 to 9): category E (Nature
+        ' 6) uses 1.0, category H (Nature 9) uses 0.
+        Dim _Exploit() As Double = {0.7, 0.7, 0.7, 0.7, 1.0, 0.7, 0.7, 0}
         ' Indexed by Nature - 10: snow (Nature 10) uses 0.5, wind (Nature 11) uses 0.7.
         Dim _Neige() As Double = {0.5, 0.7}
         Dim Comb As Integer
@@ -1192,7 +1197,7 @@ Public Class frmCharge
                     Tmp.Type = 1
 
                     If Ch.Nature <= 9 Then
-                        ' Example: category A gives 1.5 × 0.7 = 1.05, and category C gives 1.5 ×
+                        ' Example: category A gives 1.5 × 0.7 = 1.05, and category E gives 1.5 ×
                         ' 1.0 = 1.5.
                         Tmp.Pond = 1.5 * _Exploit(Ch.Nature - 2)
                     Else

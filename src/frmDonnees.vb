@@ -685,7 +685,7 @@ Public Class frmDonnees
                     Case 10
                         Nat = "Neige <1000m"
                     Case 11
-                        Nat = "Neige >1000m"
+                        Nat = "Vent"
                     Case 12
                         Nat = "Vent"
                 End Select
