@@ -1628,7 +1628,7 @@ noErr:
         Dim writer As StreamWriter = Nothing
         Try
             ' Aff.FileName receives only the list of XML names; the data itself goes to separate
-            ' files in Aff.msgData. CreateText replaces any existing index file.
+            ' files in the same folder. CreateText replaces any existing index file.
             writer = File.CreateText(Aff.FileName)
             ' Reload skips exactly one line before the names, so this header must stay a single
             ' line.
@@ -1666,16 +1666,17 @@ noErr:
             End If
         End Try
 
-        ' Every object is written to Aff.msgData, whatever folder holds the index file.
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Semel_msg + ".xml", Semel)
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Poto_msg + ".xml", Poto)
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Pieu_msg + ".xml", Pieu)
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Barrette_msg + ".xml", Barrette)
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Acier_msg + ".xml", aci)
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Beton_msg + ".xml", bet)
-        SerializeSysKeys(Aff.msgData + "\" + fichier_CombELU_Str_msg + ".xml", Combinaisons)
+        ' Every object is written beside the index file, where DeSerializeData reads it.
+        Dim Racine As String = Left(Aff.FileName, Math.Max(InStrRev(Aff.FileName, "\"), InStrRev(Aff.FileName, "/")) - 1)
+        SerializeSysKeys(Racine + "\" + fichier_Semel_msg + ".xml", Semel)
+        SerializeSysKeys(Racine + "\" + fichier_Poto_msg + ".xml", Poto)
+        SerializeSysKeys(Racine + "\" + fichier_Pieu_msg + ".xml", Pieu)
+        SerializeSysKeys(Racine + "\" + fichier_Barrette_msg + ".xml", Barrette)
+        SerializeSysKeys(Racine + "\" + fichier_Acier_msg + ".xml", aci)
+        SerializeSysKeys(Racine + "\" + fichier_Beton_msg + ".xml", bet)
+        SerializeSysKeys(Racine + "\" + fichier_CombELU_Str_msg + ".xml", Combinaisons)
         ' Aff is written last, matching the order DeSerializeData reads it in.
-        SerializeSysKeys(Aff.msgData + "\" + fichier_Affaire_msg + ".xml", Aff)
+        SerializeSysKeys(Racine + "\" + fichier_Affaire_msg + ".xml", Aff)
     End Sub
 
     ''' <summary>

@@ -11,6 +11,10 @@ Public Class frmSemelle
     ''' Path of the last calculation note written in this session, empty until then.
     ''' </summary>
     Dim Fichier_NotedeCalcul As String = String.Empty
+    ''' <summary>
+    ''' The data form opened by frmSemelle_Load, redrawn by New and Open.
+    ''' </summary>
+    Dim frmDon As frmDonnees
 #Region "Chargement et Fermeture formulaire Mdi_Semelle_Pieux"
     ''' <summary>
     ''' Startup order: hide the status bar and print buttons, and disable every data menu except
@@ -118,15 +122,14 @@ Public Class frmSemelle
             '----------------------------------------------------
             'Chargement du formulaire d'acquisition de données
             '----------------------------------------------------
-            Dim frmDon As New frmDonnees
+            frmDon = New frmDonnees
             frmDon.MdiParent = Me
             ' The splitter is placed at one eighth of the form width, measured before maximising.
             ' A width of 800 gives 100, and CInt rounds halves to even.
             frmDon.SpC1.SplitterDistance = CInt(frmDon.Width / 8)
             frmDon.Show()
             ' The form is tiled, then maximised, and ControlBox is turned off so the data form has
-            ' no close box. ShowNewForm and OpenFile cast ActiveMdiChild to frmDonnees, so they
-            ' rely on this form being the active child.
+            ' no close box. ShowNewForm and OpenFile redraw it through frmDon.
             frmDon.MdiParent.LayoutMdi(MdiLayout.TileVertical)
             frmDon.WindowState = FormWindowState.Maximized
             frmDon.ControlBox = False
@@ -215,8 +218,8 @@ Public Class frmSemelle
 
         Me.Text = "Semelle sur pieux en béton armé : [ aucun fichier chargé ]"
         ' Outside the Try, so the data form is redrawn even when the configuration fell back to
-        ' defaults. The cast needs the active MDI child to be frmDonnees.
-        Dim ze As frmDonnees = Me.ActiveMdiChild
+        ' defaults.
+        Dim ze As frmDonnees = frmDon
         ze.Affichage_Données()
         ze.Affichage_Charges()
         ze.Pb1.Refresh()
@@ -259,6 +262,10 @@ Public Class frmSemelle
 
                 'Affichage de la boite de dialogue
                 If (.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
+                    ' A drawing left open would repaint from the bar lists, which are not saved.
+                    For Each fd As Form In Me.MdiChildren
+                        If TypeOf fd Is frmDessin Then fd.Close()
+                    Next
                     Semel = New clsSemelle
                     Poto = New clsPoteau
                     Pieu = New clsPieu
@@ -278,12 +285,12 @@ Public Class frmSemelle
                     T2 = String.Empty
                     vrf = True
                     ' Lecture_chaine rewrites T1 to the bare file name and puts the folder, with
-                    ' its trailing backslash, into T2. The title bar shows only the file name.
+                    ' its trailing separator, into T2. The title bar shows only the file name.
                     Lecture_chaine(T1, T2, vrf)
                     If vrf = True Then
                         DeSerializeData(T2, vrf)
                         Me.Text = "Semelle sur pieux en béton armé : [" & T1 & " ]"
-                        Dim ze As frmDonnees = Me.ActiveMdiChild
+                        Dim ze As frmDonnees = frmDon
                         ze.Affichage_Données()
                         ze.Affichage_Charges()
                         ze.Pb1.Refresh()
@@ -322,8 +329,8 @@ Public Class frmSemelle
     End Sub
 
     ''' <summary>
-    ''' Splits a full path at the last backslash. For example, "C:\Proj\Ex1.txt" gives toto =
-    ''' "Ex1.txt" and Racine = "C:\Proj\". A path with no backslash leaves toto unchanged and Racine
+    ''' Splits a full path at the last backslash or slash. For example, "C:\Proj\Ex1.txt" gives toto =
+    ''' "Ex1.txt" and Racine = "C:\Proj\". A path with no separator leaves toto unchanged and Racine
     ''' empty. Verif is only ever set to False here, on an exception.
     ''' </summary>
     Private Sub Lecture_chaine(ByRef toto As String, ByRef Racine As String, ByRef Verif As Boolean)
@@ -335,7 +342,7 @@ Public Class frmSemelle
             toto = Trim(toto)
             nc = Len(toto)
             bz = nc
-            pos = InStrRev(toto, "\")
+            pos = Math.Max(InStrRev(toto, "\"), InStrRev(toto, "/"))
             nc = nc - pos
             Stot = toto
             bz = bz - nc
