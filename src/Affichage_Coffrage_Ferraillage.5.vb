@@ -749,12 +749,15 @@ Partial Module Affichage_Coffrage_Ferraillage
                         End Select
                     End If
                     ' Flat frames and transverse pins are listed only for calculation methods 1
-                    ' and 3.
+                    ' and 3, when sized.
                     Select Case .Methode_de_Calcul
                         Case 1, 3
+                            If .CadreHA_H.ØHA > 0 Then
                             TextArma = .CadreHA_H.nAt.ToString("#0") & " cadres à plat HA" & (.CadreHA_H.ØHA * 1000).ToString("#0") & " x " & (.CadreHA_H.LtCadre * 100).ToString("#0")
                             Nomenclature_Cadre(g, origineX, origineY, largeurN1, largeurN2, largeurArmatures, largeurFormes, hauteur_ligne, hauteur_titre, _
                                                     N, Support, pen, Brush, Font, TextArma, 1)
+                            End If
+                            If .SecondaireTransHA.ØHA > 0 Then
                             With .SecondaireTransHA
                                 TextArma = .nepingleY.ToString("#0") & " x " & .nepingleX.ToString("#0") & " épingles HA" _
                                           & (.ØHA * 1000).ToString("#0") & " x " & (.LtEpingleY * 100).ToString("#0")
@@ -767,6 +770,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                             Esp_epingle = Math.Truncate((Esp_epingle + 0.005) * 100) / 100
                             Nomenclature_Epingle(g, origineX, origineY, largeurN1, largeurN2, largeurArmatures, largeurFormes, hauteur_ligne, hauteur_titre, _
                                                 N, Support, pen, Brush, Font, TextArma, Lepingle, Esp_epingle)
+                            End If
                             If .Ha_Construct.Lacier1 > 0.1 Then
                             End If
                     End Select

@@ -408,6 +408,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .CadreHA.nepingleX = 0
             .CadreHA.nepingleY = 0
             If RmaxU <= 1.1 Then
+                .CadreHA.ØHA = 0.01 'HA10 des Recommandations, sauf diamètre imposé ci-dessous
                 'Vérification du diamètre proposé
                 'HA6 est inutilisable pour les ligatures  dispo comme Dm piqueuse
                 If .CadreHA_ØProj > 0.001 AndAlso .CadreHA_ØProj <= 0.01 Then
@@ -443,12 +444,12 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 .CadreHA.st.Clear()
                 'On débute de l'arête droite des aciers latéraux HA8
                 'Même s'il sont retirés du calcul
-                ainter = .LitInf(0).X1acier + 0.01
+                ainter = .Ha_Construct.X1acier + 0.01
                 ainter = Truncate(ainter * 100) / 100
                 .CadreHA.st.Add(ainter)
                 Do
                     ainter += 0.12
-                    If ainter > .LitInf(0).X2acier Then Exit Do
+                    If ainter > .Ha_Construct.X2acier Then Exit Do
                     .CadreHA.st.Add(0.12)
                     ' Returning here also skips the WriteEndGroup and Metre_Cadre calls at the end
                     ' of the method.

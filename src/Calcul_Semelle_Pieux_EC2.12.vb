@@ -593,16 +593,16 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     End If
                     .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += .CadreHA.nAt * .CadreHA.LtCadre
 
-                    ' Only methods 1 and 3 add horizontal frames and transverse pins. Methods 2
-                    ' and 4 add none.
+                    ' Only methods 1 and 3 add horizontal frames and transverse pins, when sized.
+                    ' Methods 2 and 4 add none.
                     Select Case .Methode_de_Calcul
                         Case 1
-                            .MetreLongAcier(Indice_Acier(.CadreHA_H.ØHA)) += .CadreHA_H.nAt * .CadreHA_H.LtCadre
-                            .MetreLongAcier(Indice_Acier(.SecondaireTransHA.ØHA)) += .SecondaireTransHA.nAt * .SecondaireTransHA.LtEpingleY
+                            If .CadreHA_H.ØHA > 0 Then .MetreLongAcier(Indice_Acier(.CadreHA_H.ØHA)) += .CadreHA_H.nAt * .CadreHA_H.LtCadre
+                            If .SecondaireTransHA.ØHA > 0 Then .MetreLongAcier(Indice_Acier(.SecondaireTransHA.ØHA)) += .SecondaireTransHA.nAt * .SecondaireTransHA.LtEpingleY
                         Case 2
                         Case 3
-                            .MetreLongAcier(Indice_Acier(.CadreHA_H.ØHA)) += .CadreHA_H.nAt * .CadreHA_H.LtCadre
-                            .MetreLongAcier(Indice_Acier(.SecondaireTransHA.ØHA)) += .SecondaireTransHA.nAt * .SecondaireTransHA.LtEpingleY
+                            If .CadreHA_H.ØHA > 0 Then .MetreLongAcier(Indice_Acier(.CadreHA_H.ØHA)) += .CadreHA_H.nAt * .CadreHA_H.LtCadre
+                            If .SecondaireTransHA.ØHA > 0 Then .MetreLongAcier(Indice_Acier(.SecondaireTransHA.ØHA)) += .SecondaireTransHA.nAt * .SecondaireTransHA.LtEpingleY
                         Case 4
                     End Select
                     'Armature

@@ -7,10 +7,11 @@ Partial Module Calcul_Semelle_Pieux_EC2
     ''' Semel.Methode_de_Calcul picks the path: 1 sizes by rigidity class, 2 hands everything to the
     ''' Recommandations Professionnelles routine, 3 uses strut-and-tie only, and 4 writes nothing
     ''' past heading 2 - 1. Whenever a check sets Verif to False the Sub exits at once, so the
-    ''' report ends at that point. i_chap is set here only on method 1's path and is passed on
-    ''' unchanged to method 2.
+    ''' report ends at that point. i_chap is set to 2 here for the hard-coded chapter 2 and
+    ''' returns the number of the last chapter written.
     ''' </summary>
     Private Sub Calcul_semelle_2_pieux_SansFlexion(ByRef i_chap As Integer, ByRef Verif As Boolean, ByRef rtf As RtfAnsiTextWriter)
+        i_chap = 2
 
         rtf.WriteStartGroup()
         rtf.FontSize = 12
@@ -722,8 +723,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     rtf.FontSize = 12
                     rtf.Underline = True
                     rtf.Bold = True
-                    ' Method 3 fixes its chapter numbers at 7 and 8 and does not update i_chap.
+                    ' Method 3 fixes its chapter numbers at 7 and 8.
                     rtf.WriteString("8 - Armatures secondaires transversales de la semelle ")
+                    i_chap = 8
                     rtf.Underline = False
                     rtf.Bold = False
                     rtf.FontSize = 9

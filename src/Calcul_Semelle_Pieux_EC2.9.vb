@@ -530,7 +530,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             If Ainf > 0.01 Then
                 ' Ainf is in m², so the limit 0.01 is 100 cm². uu caps the aci.Ø_Norm index that
                 ' the search below can reach.
-                uu = 10
+                uu = 9 'dernier indice de Ø_Norm et Ha_Lg (HA40)
             Else
                 uu = 8
             End If

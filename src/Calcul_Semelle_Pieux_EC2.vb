@@ -47,7 +47,6 @@ Partial Module Calcul_Semelle_Pieux_EC2
                             Call Calcul_semelle_2_pieux_PoteauAvecFlexion(i_chap, Verif, rtf)
                             If Verif = False Then Exit Sub
                     End Select
-                    i_chap += 1
 
                 Case 3
 
@@ -56,6 +55,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
 
             End Select
         End With
+        i_chap += 1
 
         Call Contrainte_Sur_Pieu(rtf, 0, i_chap)
 
@@ -123,7 +123,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 Dim img As Image = My.Resources.Test1250_890
                 Dim g As Graphics = Graphics.FromImage(img)
                 Affichage_Coffrage_Ferraillage.Affichage_Coffrage_Ferraillage_Semelle(g, 2, 1250, 890, True) 'g, TypeAffichage, LargeurImage, HauteurImage,fontion_note
-                img.Save(IO.Directory.GetCurrentDirectory.ToString & "\test1.bmp")
+                img.Save(IO.Path.Combine(IO.Directory.GetCurrentDirectory.ToString, "test1.bmp")) ' GDI+ ne suit pas MONO_IOMAP
                 g.Dispose()
                 ' The plan is drawn at 1250 × 890 and then rotated 90° clockwise, so it is
                 ' inserted as 890 × 1250.

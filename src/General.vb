@@ -622,7 +622,7 @@ noErr:
                 zoomY = (height * 0.75) / Largeur_Dessin
 
                 frmDonnees.Affichage_Dessin_Geometrie(rectGraph, 2, width, height, zoomY, Largeur_Dessin)
-                Geometry.Save(IO.Directory.GetCurrentDirectory.ToString + "\test2.bmp")
+                Geometry.Save(IO.Path.Combine(IO.Directory.GetCurrentDirectory.ToString, "test2.bmp")) ' GDI+ ne suit pas MONO_IOMAP
                 rectGraph.Dispose()
 
                 rtf.InsertImage(Geometry)

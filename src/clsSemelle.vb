@@ -80,8 +80,8 @@ Imports System.Xml.Serialization
     Property Modele_Ferraillage_1pieu As Integer = 1 '2 : ferraillage lié et avalaisé ; 1 : ferraillage lié et rectiligne
     Property nepingleX As Integer = 1 'nombre de pingle suivant x pour ferraillage d'angle des semelles
     Property nepingleY As Integer = 1
-    Property stMaxCadreEclat As Double 'espacement max entre cadre d'éclatement en mode de calcul simplifié
-    Property stminCadreEclat As Double 'espacement min entre cadre d'éclatement en mode de calcul simplifié
+    Property stMaxCadreEclat As Double = 0.3 'espacement max entre cadre d'éclatement en mode de calcul simplifié
+    Property stminCadreEclat As Double = 0.1 'espacement min entre cadre d'éclatement en mode de calcul simplifié
     Property Cadre_StMax As Double = 0 '(m) espacement longitudinal maximum entre cadres d'effort tranchant en m
     Property Cadre_Stmin As Double = 0 '(m) espacement longitudinal minimum entre cadres d'effort tranchant en m
     Property Cadre_Modele As Integer = 1 'type de ferraillage transversal 1 : cadre à 135°, 2 : cadre à 90°, 3 : 2 epingles à 135°

@@ -536,7 +536,7 @@ Public Class frmSemelle
         Dim sw As New System.IO.StringWriter
         Dim rw As New To_Rtf.RtfAnsiTextWriter(sw, New Font(FontFamily.GenericSerif, 12, FontStyle.Regular))
         Dim RtfString As String
-        Dim cas As Integer
+        Dim cas As Integer = 1 'dernier chapitre écrit par Ecriture_Hypothese_Note_de_calcul
         Try
             ' Reset before the checks, so that a stop in Coherence_donnees or in the engine leaves
             ' Résultats disabled and printing off.
