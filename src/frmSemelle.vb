@@ -172,6 +172,10 @@ Public Class frmSemelle
 
         Try
             Semel.Defini = False
+            ' A drawing left open would repaint from the bar lists emptied here.
+            For Each fd As Form In Me.MdiChildren
+                If TypeOf fd Is frmDessin Then fd.Close()
+            Next
 
             Semel = New clsSemelle
             Poto = New clsPoteau

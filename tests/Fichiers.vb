@@ -57,6 +57,8 @@ Public Class Fichiers
         Dim d As New frmDessin With {.MdiParent = f}
         d.Show()
         f.NewToolStripMenuItem.PerformClick()
+        ' Le dessin de l'ancien projet est fermé: il se redessinerait à partir de listes vides.
+        Assert.True(d.IsDisposed)
         Assert.False(Semel.Defini)
         Assert.Equal(0, Semel.Chge.Count)
         f.Dispose()
