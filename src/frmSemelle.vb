@@ -497,8 +497,8 @@ Public Class frmSemelle
     ''' table and sketch kept the data of before. Each input form redraws it when it is disposed.
     ''' </summary>
     Private Sub Saisie_Fermee(ByVal sender As Object, ByVal e As EventArgs)
-        Dim ze As frmDonnees = TryCast(Me.ActiveMdiChild, frmDonnees)
-        If ze Is Nothing Then Exit Sub
+        Dim ze As frmDonnees = frmDon
+        If ze Is Nothing OrElse ze.IsDisposed Then Exit Sub
         ze.Affichage_Données()
         ze.Affichage_Charges()
         ze.Pb1.Refresh()
