@@ -151,10 +151,10 @@ Public Class frmCharge
             Affichage_Comb(1)
         End If
 
-        ' Posés ici et non dans le designer: sous Mono, l'édition ouverte à la création des tableaux
+        ' Posé ici et non dans le designer: sous Mono, l'édition ouverte à la création du tableau
         ' (cellule vide refusée par CellValidating) faisait échouer l'ouverture du formulaire.
+        ' DgvComb le reçoit à l'ouverture de son onglet, une fois son handle créé.
         DgvCharge.EditMode = DataGridViewEditMode.EditOnEnter
-        DgvComb.EditMode = DataGridViewEditMode.EditOnEnter
 
     End Sub
 #End Region
@@ -1343,6 +1343,7 @@ Public Class frmCharge
 
             Case 1
 
+                DgvComb.EditMode = DataGridViewEditMode.EditOnEnter
                 ' Recounts when the combinations tab opens, so lblCombNb matches the stored list.
                 With Aff
                     .Combinaison_ELU_ELS()
