@@ -1034,6 +1034,7 @@ Public Class frmCharge
         BtnPlusComb.Visible = False
 
         lblCombNb.Text = "1"
+        LblComb.Text = "1"
 
         'Initialisation tableau réactionde combinaison
         DgvComb.Rows.Clear()
