@@ -245,7 +245,7 @@ Partial Class frmCharge
         Me.lblCombNb.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblCombNb.Location = New System.Drawing.Point(481, 17)
         Me.lblCombNb.Name = "lblCombNb"
-        Me.lblCombNb.Size = New System.Drawing.Size(58, 30)
+        Me.lblCombNb.Size = New System.Drawing.Size(58, 40)
         Me.lblCombNb.TabIndex = 149
         Me.lblCombNb.Text = "1"
         Me.lblCombNb.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -328,6 +328,7 @@ Partial Class frmCharge
         Me.LblComb.Name = "LblComb"
         Me.LblComb.Size = New System.Drawing.Size(19, 20)
         Me.LblComb.TabIndex = 141
+        Me.LblComb.UseCompatibleTextRendering = True
         Me.LblComb.Text = "1"
         '
         'Label4
