@@ -133,8 +133,8 @@ Partial Module Calcul_Semelle_Pieux_EC2
             'Définir le rayon du mandrin pour le repère 1
             Select Case aci.Choix_MandrinL
                 ' Option 1 uses the tabulated dm/Φ diameter. Option 2 uses 4φ for indices below 6
-                ' and 7φ from 6 up. Option 3 uses the first commercial diameter of at least 10φ.
-                ' If option 3 finds none, or the option is outside 1 to 3, rayon stays 0.
+                ' and 7φ from 6 up. Options 3 and 4 use the first commercial diameter of at least
+                ' 10φ. If none is found, or the option is outside 1 to 4, rayon stays 0.
                 Case 1 'Application du rapport dm/Φ pour définition du dm
                     rayon = aci.dmL(Ind_dm) / 2
                 Case 2 'Application des spécifications 4Ø / 7Ø
@@ -143,7 +143,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     Else
                         rayon = 7 * aci.Ø_Norm(Ind_dm) / 2
                     End If
-                Case 3 'Application des valeurs réelles commerciales
+                Case 3, 4 'Application des valeurs réelles commerciales
                     For i = 0 To aci.dmR.Count - 1
                         If (10 * aci.Ø_Norm(Ind_dm) <= aci.dmR(i)) Then
                             rayon = aci.dmR(i) / 2
@@ -493,7 +493,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                             Do
                                 If aci.Ha_Tr(ind_bar_t) = True Then Exit For
                                 ind_bar_t += 1
-                                If ind_bar_t = aci.Ø_Norm.Count Then
+                                If ind_bar_t = aci.Ha_Tr.Count Then
                                     msg = "Module RP_semelle_2_pieux_Acier_repartition_vertical: aucun diamètre " &
                                         "autorisé pour l'armature d'effort tranchant."
 
@@ -694,7 +694,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         Do
                             If aci.Ha_Tr(ind_bar_t) = True Then Exit For
                             ind_bar_t += 1
-                            If ind_bar_t = aci.Ø_Norm.Count() Then
+                            If ind_bar_t = aci.Ha_Tr.Count() Then
                                 msg = "Module Semelle_2_pieux_Acier_repartition_vertical: aucun diamètre " &
                                       "autorisé pour l'armature d'effort tranchant."
 

@@ -527,8 +527,8 @@ Partial Module Calcul_Semelle_Pieux_EC2
                                     .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += nbar_enr * .CadreHA.LtEpingleY
                                 Case 41
                                     nbar_enr = .CadreHA.nAt * (.nepingleX + .nepingleY)
-                                    .MetreArmaTotal += aci.MassVol * (nbar_enr * .CadreHA.Aire() * (.CadreHA.LtEpingleX + .CadreHA.LtEpingleY))
-                                    .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += nbar_enr * (.CadreHA.LtEpingleX + .CadreHA.LtEpingleY)
+                                    .MetreArmaTotal += aci.MassVol * (.CadreHA.nAt * .CadreHA.Aire() * (.nepingleX * .CadreHA.LtEpingleX + .nepingleY * .CadreHA.LtEpingleY))
+                                    .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += .CadreHA.nAt * (.nepingleX * .CadreHA.LtEpingleX + .nepingleY * .CadreHA.LtEpingleY)
                             End Select
 
                             ' Vertical reinforcement is weighed with the CadreHA bar area and

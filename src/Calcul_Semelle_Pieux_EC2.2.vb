@@ -406,7 +406,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .CadreHA.nAt = nbar
 
             If nbar > 0 Then
-                .CadreHA.LtCadre = (.bx + .by - .enrLat * 4.0# + 1.426 * Dm_At(1) / 2.0# + 16.713 * .CadreHA.ØHA)
+                .CadreHA.LtCadre = (2.0# * (.bx + .by - .enrLat * 4.0#) + 1.426 * Dm_At(1) / 2.0# + 16.713 * .CadreHA.ØHA)
                 .CadreHA.LtCadre = Truncate((.CadreHA.LtCadre + 0.01) * 100.0#) / 100.0#
             Else
                 .CadreHA.LtCadre = 0.0#

@@ -405,6 +405,11 @@ Partial Module Calcul_Semelle_Pieux_EC2
 
                     End If
 
+                    ' Verif is not tested after this call, so the transverse section is written
+                    ' whatever the anchorage check returns. It sets the bottom layer ends, read by
+                    ' the horizontal frames.
+                    Calcul_Ancrage_LitInf(Acier_Travee_ac, Verif, rtf, zz_HT_sansEnrobage)
+
                     ' 0.00001 m² is 0.1 cm²/ml. Below that, horizontal secondary steel is treated
                     ' as absent.
                     If Vth_fl > 0.00001 Then
@@ -431,10 +436,6 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         rtf.WriteEndGroup()
 
                     End If
-
-                    ' Verif is not tested after this call, so the transverse section is written
-                    ' whatever the anchorage check returns.
-                    Calcul_Ancrage_LitInf(Acier_Travee_ac, Verif, rtf, zz_HT_sansEnrobage)
 
                     'Calcul_Armatures_secondaires_transversales
                     rtf.WriteStartGroup()
@@ -691,6 +692,11 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     ' BT routine.
                     Armature_secondaire_BT_2_pieux(i_nodur, Ym_st, Acier_Sup_ac, 0.9 * Z, bch, x1_pot, ααrad, Vth_BT, Vth_Fl, rtf)
 
+                    ' The frames are laid between the outer pile faces, as in method 1.
+                    Dim Lc3 As Double = (.bx - General.Pieu.pieuLx - General.Pieu.Øpieu) / 2
+                    .Ha_Construct.X1acier = (System.Math.Truncate(Lc3 * 100) - 2) / 100
+                    .Ha_Construct.X2acier = System.Math.Truncate((.bx - Lc3 + 0.03) * 100) / 100
+
                     rtf.WriteStartGroup()
                     rtf.FontSize = 12
                     rtf.FontSize = 9
@@ -701,6 +707,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     Semelle_2_pieux_Acier_repartition_vertical(Vth_BT, Verif, rtf)
 
                     If Verif = False Then Exit Sub
+
+                    ' The bottom layer ends, read by the horizontal frames, are set here.
+                    Calcul_Ancrage_LitInf(Acier_Travee_ac, Verif, rtf, Z)
 
                     rtf.WriteStartGroup()
                     rtf.FontSize = 12
@@ -714,8 +723,6 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     Semelle_2_pieux_Acier_repartition_horizontal(Vth_Fl, Verif, rtf)
 
                     If Verif = False Then Exit Sub
-
-                    Calcul_Ancrage_LitInf(Acier_Travee_ac, Verif, rtf, Z)
 
                     'Calcul_Armatures_secondaires_transversales
                     rtf.WriteStartGroup()

@@ -383,6 +383,11 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         TAv = System.Math.Max(TavH, TAvB)
                         TAh = System.Math.Max(TahH, TAhB)
 
+                        ' The frames are laid between the outer pile faces, as in method 1.
+                        Dim Lc As Double = (.bx - General.Pieu.pieuLx - General.Pieu.Øpieu) / 2
+                        .Ha_Construct.X1acier = (System.Math.Truncate(Lc * 100) - 2) / 100
+                        .Ha_Construct.X2acier = System.Math.Truncate((.bx - Lc + 0.03) * 100) / 100
+
                         rtf.WriteStartGroup()
                         rtf.FontSize = 12
                         rtf.FontSize = 9
@@ -392,6 +397,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         Call Semelle_2_pieux_Acier_repartition_vertical(TAv, Verif, rtf)
                         If Verif = False Then Exit Sub
 
+                        '...Vérification des efforts d'adhérence (extrémités du lit inférieur, lues par les cadres horizontaux)
+                        Call Calcul_Ancrage_LitInf(ha_final, Verif, rtf, 0)
+
                         rtf.WriteStartGroup()
                         rtf.FontSize = 12
                         rtf.FontSize = 9
@@ -400,9 +408,6 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         rtf.WriteEndGroup()
                         Call Semelle_2_pieux_Acier_repartition_horizontal(TAh, Verif, rtf)
                         If Verif = False Then Exit Sub
-
-                        '...Vérification des efforts d'adhérence
-                        Call Calcul_Ancrage_LitInf(ha_final, Verif, rtf, 0)
 
                         rtf.WriteStartGroup()
                         rtf.FontSize = 12

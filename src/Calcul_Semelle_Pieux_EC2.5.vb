@@ -239,16 +239,11 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 ' initial 0.
                 If i = 1 Then NminU = Ra
 
-                If Ra > RmaxU Then
-                    RmaxU = Ra
-                    If Rb > RmaxU Then RmaxU = Rb
+                If Ra > RmaxU Then RmaxU = Ra
+                If Rb > RmaxU Then RmaxU = Rb
 
-                End If
-
-                If Ra < NminU Then
-                    NminU = Ra
-                    If Rb < NminU Then NminU = Rb
-                End If
+                If Ra < NminU Then NminU = Ra
+                If Rb < NminU Then NminU = Rb
             Next i
 
             ''NMaxU avec Poids Propre
@@ -279,10 +274,8 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         Rb = NS(i) / 2 + MyS(i) / Barrette.Bar_L + HxS(i) * .h / Barrette.Bar_L
                 End Select
 
-                If Ra > RmaxS Then
-                    RmaxS = Ra
-                    If Rb > RmaxS Then RmaxS = Rb
-                End If
+                If Ra > RmaxS Then RmaxS = Ra
+                If Rb > RmaxS Then RmaxS = Rb
 
             Next i
             NmaxS = 2 * RmaxS

@@ -617,7 +617,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Sacier = (.LitInf(0).nbar * Math.PI * .LitInf(0).ØHA ^ 2) / 4
 
             'Contrainte de traction des aciers dans la semelle
-            σs = aci.fyk / aci.γsd * (Sacier / Ainf)
+            σs = aci.fyk / aci.γsd * (Ainf / Sacier)
 
             Call Contrainte_Sur_Pieu(rtf, σpieu, 0) 'Pour l'ancrage seulement
 
@@ -633,12 +633,12 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     'Longueur disponible jusqu'à l'arête de la semelle
                     Lmax = Pieu.Øpieu + Ecart - .enrLat - 0.01
 
-                ' Case 2 makes the available length half a pile diameter shorter than case 1, and
-                ' leaves X2acier at its previous value.
+                ' Case 2 makes the available length half a pile diameter shorter than case 1.
                 Case 2
                     .LitInf(0).Ancrage = 2
                     'Position max du lit d'acier dans la semelle
                     .LitInf(0).X1acier = (Pieu.Øpieu / 2) + Ecart
+                    .LitInf(0).X2acier = .bx - (Pieu.Øpieu / 2) - Ecart
                     'Longueur disponible jusqu'à l'arête de la semelle
                     Lmax = (Pieu.Øpieu / 2) + Ecart - .enrLat - 0.01
             End Select

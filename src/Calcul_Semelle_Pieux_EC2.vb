@@ -508,14 +508,16 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     Arm_crit = (.nAt * .Aire) 'Aire() retourne l'aire de 2 brins. 
                     k = 1
                     ' Diameters Ø_Norm(2) to Ø_Norm(5) are tried in turn as k grows. When k
-                    ' reaches 6 the search stops with a warning, leaving ØHA and Arm_crit at the
-                    ' last diameter tried. The hoop count nAt is never changed in this branch.
+                    ' reaches 6 the search stops with a warning and HA20 (Ø_Norm(6)) is taken,
+                    ' as the warning says. The hoop count nAt is never changed in this branch.
                     Do Until Arm_crit >= As_reparti
 
                         k += 1
                         If k + 1 > 6 Then
                             msg = "Armatures pour cadre anti-éclatement: le diamètre n'a pu être calculé. Il est pris HA20 pour pouvoir continuer le calcul."
                             General.Aff.msg_Avertiss.Add(msg)
+                            .ØHA = General.aci.Ø_Norm(6)
+                            Arm_crit = .nAt * .Aire
                             Exit Do
                         End If
                         ' When aci.Ha_Tr(k) is False, index k is skipped and the previous diameter

@@ -98,13 +98,15 @@ Public Class clsPoteau
         End Set
     End Property
     ''' <summary>
-    ''' Classifies bending per direction: 0 when no eccentricity is positive, 1 when one is positive
-    ''' but within b/6, 2 when one exceeds b/6. Both flags are reset first, so each call
+    ''' Classifies bending per direction: 0 when every eccentricity is zero, 1 when one is non-zero
+    ''' but within b/6, 2 when one exceeds b/6 (either sign). Both flags are reset first, so each call
     ''' reclassifies from scratch.
     ''' </summary>
     Public Sub Verif_Flexion()
         _FlexionX = 0
         _FlexionY = 0
+        ' The limits b/6 are those of the column section: px along x, py along y.
+        _bx = _px : _by = _py
 
         Dim N_plus(General.Aff.ELU) As Double
         Dim Mx_plus(General.Aff.ELU) As Double
@@ -140,8 +142,8 @@ Public Class clsPoteau
         For i = 1 To UBound(N_plus)
             ' The moment about y sets the eccentricity along x, so Ex pairs My with N and Ey pairs
             ' Mx with N.
-            Ex = My_plus(i) / N_plus(i)
-            Ey = Mx_plus(i) / N_plus(i)
+            Ex = Math.Abs(My_plus(i) / N_plus(i))
+            Ey = Math.Abs(Mx_plus(i) / N_plus(i))
             ' The flag can only rise, because case 2 does nothing. The worst combination decides.
             ' For example, with bx = 0.6 the limit is 0.1, so Ex = 0.05 gives 1 and Ex = 0.15
             ' gives 2.
@@ -165,8 +167,8 @@ Public Class clsPoteau
         ' Service combinations go through the same test and can still raise a flag that the
         ' ultimate combinations left lower.
         For i = 1 To UBound(N_min)
-            Ex = My_min(i) / N_min(i)
-            Ey = Mx_min(i) / N_min(i)
+            Ex = Math.Abs(My_min(i) / N_min(i))
+            Ey = Math.Abs(Mx_min(i) / N_min(i))
             Select Case _FlexionX
                 Case 0
                     If Ex > _bx / 6 Then _FlexionX = 2 Else If Ex > 0 Then _FlexionX = 1
