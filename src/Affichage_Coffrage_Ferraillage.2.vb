@@ -30,6 +30,10 @@ Partial Module Affichage_Coffrage_Ferraillage
 
     With General.Semel
 
+      ' Le moteur (méthode 2) ne dimensionne pas les lits LitInf, LitInf_Y et LitSup de ce modèle:
+      ' sans eux, pas d'armatures à dessiner.
+      If .LitInf.Count = 0 Or .LitInf_Y.Count = 0 Or .LitSup.Count = 0 Then Exit Sub
+
       ' Support 1 or 2 is the building footing and 3 is the pylon. Any other value keeps the pens
       ' and fonts from the declarations and leaves Cl_presc at 0.
       Select Case Support

@@ -4,6 +4,11 @@ Public Class frmDessin
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        ' La page doit être en paysage avant l'impression: dans pdoc_PrintPage il est trop tard
+        ' pour la page en cours.
+        With pdoc.DefaultPageSettings
+            .Landscape = True
+        End With
     End Sub
 
     Private Sub frmDessin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -18,10 +23,6 @@ Public Class frmDessin
 
         Dim LargeurPge As Integer '  mm
         Dim HauteurPge As Integer ' mm
-
-        With pdoc.DefaultPageSettings
-            .Landscape = True
-        End With
 
         LargeurPge = 210
         HauteurPge = 297
