@@ -451,11 +451,15 @@ Public Class frmSemelle
                 Case 1
                     AddHandler frmDessin.pdoc.PrintPage, AddressOf frmDessin.pdoc_PrintPage
                     Dim ppdlg As New PrintPreviewDialog()
+                    ' L'aperçu de Mono laisse son contrôleur d'aperçu sur le document: celui de
+                    ' l'impression est remis après, sans quoi Imprimer n'imprimerait plus.
+                    Dim Controleur As Printing.PrintController = frmDessin.pdoc.PrintController
                     ppdlg.Document = frmDessin.pdoc
                     ' Landscape is set on the document's default page settings, so it also applies
                     ' to later prints of the same document.
                     ppdlg.Document.DefaultPageSettings.Landscape = True
                     ppdlg.ShowDialog() 'Affiche la console Apercu avant Impression
+                    frmDessin.pdoc.PrintController = Controleur
 
             End Select
         Catch ex As Exception
