@@ -1,0 +1,145 @@
+Imports System.Text.RegularExpressions
+
+' Le modèle posé comme le posent les formulaires (Géométrie, Charge, Matériaux, Modélisation),
+' puis la note écrite comme frmSemelle l'écrit (hypothèses puis moteur de calcul).
+Public Module Modele
+    ''' <summary>Semelle sur nbPieux pieux (cotes en cm comme saisies), charges G et Q en kN.</summary>
+    Public Sub Poser(ByVal nbPieux As Integer, ByVal methode As Integer, Optional ByVal G_My As Double = 0, Optional ByVal Q_My As Double = 0)
+        Dossier.Vide()
+        Directory.CreateDirectory("Note_de_calcul")
+        Semel = New clsSemelle : Poto = New clsPoteau : Pieu = New clsPieu
+        bet = New clsBeton : aci = New clsAcier : Aff = New clsAffaire
+        Combinaisons.Clear()
+        Variables_generales()
+        ' Géométrie (frmGeom.Lecture)
+        Semel.type = nbPieux
+        If nbPieux = 1 Then
+            Pieu.Øpieu = 80 / 100 : Semel.bx = 100 / 100 : Semel.by = 100 / 100 : Semel.h = 80 / 100
+        Else
+            Pieu.Øpieu = 60 / 100 : Pieu.pieuLx = 180 / 100 : Semel.bx = 260 / 100 : Semel.by = 100 / 100 : Semel.h = 100 / 100
+        End If
+        Poto.CoffragePoteau = 1 : Poto.px = 45 / 100 : Poto.py = Poto.px
+        Semel.Defini = True : Pieu.Defini = True : Poto.Defini = True
+        ' Charge (frmCharge.Lecture_Charge, Lecture_Combinaison): kN et kN.m lus puis divisés par 1000
+        Semel.Chge.Add(New Charge With {.Num = 1, .Nature = 1, .N = 1000 / 1000, .My = G_My / 1000})
+        Semel.Chge.Add(New Charge With {.Num = 2, .Nature = 2, .N = 500 / 1000, .My = Q_My / 1000})
+        For Each c In {New Combinaison With {.Num = 1, .Type = 1, .Charge = 1, .Pond = 1.35},
+                       New Combinaison With {.Num = 1, .Type = 1, .Charge = 2, .Pond = 1.5},
+                       New Combinaison With {.Num = 1, .Type = 3, .Charge = 1, .Pond = 1},
+                       New Combinaison With {.Num = 1, .Type = 3, .Charge = 2, .Pond = 1}}
+            Combinaisons.Add(c)
+        Next
+        ' Matériaux (frmMateriaux.Lecture): C25/30, granulat 20 mm
+        bet.fck = 25 : bet.dg = 0.02
+        ' Modélisation (frmEnvironnement.Lecture): méthode, classe d'exposition XC2
+        Semel.Methode_de_Calcul = methode
+        Semel.XC2 = True : Semel.Enrobage = False
+        ' Calcul (frmSemelle.Coherence_donnees)
+        Aff.Combinaison_ELU_ELS()
+        Poto.Verif_Flexion()
+        If nbPieux = 2 Then
+            If Semel.Cadre_Stmin = 0 Then Semel.Cadre_Stmin = Semel.stminConf
+            If Semel.Cadre_StMax = 0 Then Semel.Cadre_StMax = Semel.stMaxConf
+        End If
+    End Sub
+
+    ''' <summary>Texte de la note (RTF dépouillé) écrite comme par Calcul.</summary>
+    Public Function Note() As String
+        Dim sw As New StringWriter
+        Dim rw As New To_Rtf.RtfAnsiTextWriter(sw, New Drawing.Font(Drawing.FontFamily.GenericSerif, 12))
+        Dim Verif As Boolean = True
+        Aff.msg_Avertiss.Clear()
+        Ecriture_Hypothese_Note_de_calcul(rw)
+        Calcul_Semelle_Pieux_EC2.Calcul_Semelle_Sur_Pieux_Suivant_EC2(0, Verif, rw)
+        Assert.True(Verif)
+        rw.Generate()
+        Dim t = Regex.Replace(Regex.Replace(sw.ToString(), "\{\\pict[^}]*\}", ""), "\\u(-?\d+)\?", Function(m) ChrW(CInt(m.Groups(1).Value) And &HFFFF))
+        t = Regex.Replace(t, "\\(line|par)\b ?", vbLf)
+        Return Regex.Replace(t, "\\[a-z]+-?\d* ?|[{}]", "")
+    End Function
+
+    ''' <summary>Numéros des titres de chapitre ("N - Titre"), dans l'ordre de la note.</summary>
+    Public Function Chapitres(ByVal texte As String) As List(Of Integer)
+        Dim l As New List(Of Integer)
+        For Each m As Match In Regex.Matches(texte, "(?m)^\s*(\d+) +- +(?=\p{L})")
+            l.Add(CInt(m.Groups(1).Value))
+        Next
+        Return l
+    End Function
+End Module
+
+Public Class Moteur
+    ' Note écrite sur le modèle posé; ses titres de chapitre doivent se suivre 1, 2, 3...
+    Private Shared Function Note() As String
+        Dim t = Modele.Note()
+        Dim c = Modele.Chapitres(t)
+        Assert.Equal(Enumerable.Range(1, c.Count), c)
+        Assert.True(c.Count >= 6)
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub Un_pieu_bielle_tirant()
+        Modele.Poser(1, 1)
+        Assert.Contains("As = 4,44 cm²", Note())
+    End Sub
+
+    <Fact>
+    Public Sub Un_pieu_semelle_sur_rocher_sans_passer_par_Ferraillage()
+        Modele.Poser(1, 2)
+        Assert.Contains("7 cadres HA8 pour une section totale de 7,04 cm²", Note())
+    End Sub
+
+    <Fact>
+    Public Sub Un_pieu_ferraillage_minimal()
+        Modele.Poser(1, 3)
+        Assert.Contains("5cadres verticaux HA8", Note())
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_bielles_et_flexion()
+        Modele.Poser(2, 1)
+        Dim t = Note()
+        Assert.Contains("RmaxU = 1,050 MN", t)
+        Assert.Contains("1 lit composé de 5 barres HA25", t)
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_recommandations_pieu_sous_1_10_MN_cadres_HA10()
+        Modele.Poser(2, 2)
+        Dim t = Note()
+        Assert.Contains("Effort par pieu (= 1,050 MN) < 1,10 MN", t)
+        Assert.Matches("\d\d cadres HA10 avec espacement initial de \d,\d\d cm complété par \d\d espacements courants de 12,00 cm", t)
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_bielle_tirant_metre_sans_cadres_horizontaux()
+        Modele.Poser(2, 3)
+        Dim t = Note()
+        Assert.Contains("As = 23,48 cm²", t)
+        Assert.Contains("Quantitatif des armatures par diamètre HA", t)
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_poteau_flechi_bielles()
+        Modele.Poser(2, 1, 150, 105)
+        Assert.Contains("R max : 1,250 MN", Note())
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_poteau_flechi_recommandations()
+        Modele.Poser(2, 2, 150, 105)
+        Assert.Contains("Effort par pieu (= 1,250 MN) > 1,10 MN", Note())
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_armatures_inferieures_au_dela_de_100_cm2()
+        Modele.Poser(2, 2)
+        Pieu.Øpieu = 1.2 : Pieu.pieuLx = 3.6 : Poto.px = 1.0 : Poto.py = 1.0
+        Semel.bx = 5.0 : Semel.by = 1.6 : Semel.h = 1.7
+        Semel.Chge(0).N = 4.5 : Semel.Chge(1).N = 2.0
+        Dim t = Note()
+        Assert.Matches("As = 1\d\d,\d\d cm²", t)
+        Assert.Contains("1 lit composé de 15 barres HA32", t)
+    End Sub
+End Class
