@@ -50,7 +50,7 @@ Public Module Modele
         Dim Verif As Boolean = True
         Aff.msg_Avertiss.Clear()
         Ecriture_Hypothese_Note_de_calcul(rw)
-        Calcul_Semelle_Pieux_EC2.Calcul_Semelle_Sur_Pieux_Suivant_EC2(0, Verif, rw)
+        Calcul_Semelle_Pieux_EC2.Calcul_Semelle_Sur_Pieux_Suivant_EC2(1, Verif, rw) ' 1 comme frmSemelle
         Assert.True(Verif)
         rw.Generate()
         Dim t = Regex.Replace(Regex.Replace(sw.ToString(), "\{\\pict[^}]*\}", ""), "\\u(-?\d+)\?", Function(m) ChrW(CInt(m.Groups(1).Value) And &HFFFF))
