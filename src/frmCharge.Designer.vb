@@ -146,7 +146,6 @@ Partial Class frmCharge
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.DgvCharge.DefaultCellStyle = DataGridViewCellStyle2
-        Me.DgvCharge.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
         Me.DgvCharge.Location = New System.Drawing.Point(17, 17)
         Me.DgvCharge.Name = "DgvCharge"
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -206,7 +205,6 @@ Partial Class frmCharge
         Me.DgvComb.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me.DgvComb.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DgvComb.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.C_Charge, Me.C_Pond})
-        Me.DgvComb.EditMode = System.Windows.Forms.DataGridViewEditMode.EditOnEnter
         Me.DgvComb.Location = New System.Drawing.Point(17, 17)
         Me.DgvComb.Name = "DgvComb"
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -247,7 +245,7 @@ Partial Class frmCharge
         Me.lblCombNb.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblCombNb.Location = New System.Drawing.Point(481, 17)
         Me.lblCombNb.Name = "lblCombNb"
-        Me.lblCombNb.Size = New System.Drawing.Size(58, 30)
+        Me.lblCombNb.Size = New System.Drawing.Size(58, 40)
         Me.lblCombNb.TabIndex = 149
         Me.lblCombNb.Text = "1"
         Me.lblCombNb.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -330,6 +328,7 @@ Partial Class frmCharge
         Me.LblComb.Name = "LblComb"
         Me.LblComb.Size = New System.Drawing.Size(19, 20)
         Me.LblComb.TabIndex = 141
+        Me.LblComb.UseCompatibleTextRendering = True
         Me.LblComb.Text = "1"
         '
         'Label4
