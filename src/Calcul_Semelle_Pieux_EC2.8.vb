@@ -154,7 +154,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σc0d = h0d / (d * Y0d)
 
             'Message d'erreur
-            If Math.Round(σc0d, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σc0d, 2) > Math.Round(σRdmax, 2) Then
                 Dim msg As String = String.Empty
 
                 msg = "Bielle droite sous poteau: Taux de compression  σc0  = " & σc0d.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
@@ -192,7 +192,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σRd2g = Fc2g / S2g
 
             'Message d'erreur
-            If Math.Round(σRd2g, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σRd2g, 2) > Math.Round(σRdmax, 2) Then
                 Dim msg As String = String.Empty
 
                 msg = "Bielle gauche sous poteau: Taux de compression σRd2  = " & σRd2g.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
@@ -211,7 +211,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σc0g = h0g / (d * Y0g)
 
             'Message d'erreur
-            If Math.Round(σc0g, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σc0g, 2) > Math.Round(σRdmax, 2) Then
                 Dim msg As String = String.Empty
                 msg = "Bielle gauche sous poteau: Taux de compression  σc0  = " & σc0g.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
                 General.Aff.msg_Avertiss.Add(msg)
@@ -291,7 +291,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             ' Td receives h0d.
             Dim σc0d = Td / (b * y0d)
             .WriteString("        → Contrainte de compression sur la facette σc0 = " & σc0d.ToString("#0.00") & " MPa ")
-            If Math.Round(σc0d, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σc0d, 2) > Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " Mpa   -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -313,7 +313,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .WriteString("        → Aire de la bielle - S2 :" & S2d.ToString("#0.000") & " m².")
             .NewLine()
             .WriteString("        → Contrainte de compression dans la bielle σRd2 = " & σRd2d.ToString("#0.00") & " MPa ")
-            If Math.Round(σRd2d, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σRd2d, 2) > Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé) -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -350,7 +350,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .NewLine()
             Dim σc0g = Tg / (b * y0g)
             .WriteString("        → Contrainte de compression sur la facette σc0 = " & σc0g.ToString("#0.00") & " MPa ")
-            If Math.Round(σc0g, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σc0g, 2) > Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " Mpa   -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -372,7 +372,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .WriteString("        → Aire de la bielle - S2 :" & S2g.ToString("#0.000") & " m².")
             .NewLine()
             .WriteString("        → Contrainte de compression dans la bielle σRd2 = " & σRd2g.ToString("#0.00") & " MPa ")
-            If Math.Round(σRd2g, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Math.Round(σRd2g, 2) > Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé) -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
