@@ -1,5 +1,7 @@
 ' Stand-in for the outside library Editeur, which can't be had here: a read-only window that shows
-' an RTF file, with the one member that the program calls.
+' an RTF file, with the one member that the program calls. Mono's RichTextBox cannot place a
+' second picture (it throws while reading), so a note with several pictures is shown without
+' them; the file itself keeps them.
 Namespace Editeur
 
     Public Class frmEdit
@@ -13,7 +15,10 @@ Namespace Editeur
         End Sub
 
         Public Sub Affichage_frmEdit(ByVal chemin As String)
-            Texte.LoadFile(chemin, RichTextBoxStreamType.RichText)
+            Dim rtf As String = IO.File.ReadAllText(chemin)
+            Dim image As New System.Text.RegularExpressions.Regex("\{\\pict[^}]*\}")
+            If image.Matches(rtf).Count > 1 Then rtf = image.Replace(rtf, "")
+            Texte.Rtf = rtf
             Text = IO.Path.GetFileName(chemin)
             Show()
         End Sub

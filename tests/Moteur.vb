@@ -1,5 +1,3 @@
-Imports System.Text.RegularExpressions
-
 ' Le modèle posé comme le posent les formulaires (Géométrie, Charge, Matériaux, Modélisation),
 ' puis la note écrite comme frmSemelle l'écrit (hypothèses puis moteur de calcul).
 Public Module Modele
@@ -43,6 +41,9 @@ Public Module Modele
         End If
     End Sub
 
+    ''' <summary>La note telle qu'écrite dans le fichier .rtf par le dernier appel de Note().</summary>
+    Public Rtf As String
+
     ''' <summary>Texte de la note (RTF dépouillé) écrite comme par Calcul.</summary>
     Public Function Note() As String
         Dim sw As New StringWriter
@@ -53,7 +54,8 @@ Public Module Modele
         Calcul_Semelle_Pieux_EC2.Calcul_Semelle_Sur_Pieux_Suivant_EC2(1, Verif, rw) ' 1 comme frmSemelle
         Assert.True(Verif)
         rw.Generate()
-        Dim t = Regex.Replace(Regex.Replace(sw.ToString(), "\{\\pict[^}]*\}", ""), "\\u(-?\d+)\?", Function(m) ChrW(CInt(m.Groups(1).Value) And &HFFFF))
+        Rtf = sw.ToString()
+        Dim t = Regex.Replace(Regex.Replace(Rtf, "\{\\pict[^}]*\}", ""), "\\u(-?\d+)\?", Function(m) ChrW(CInt(m.Groups(1).Value) And &HFFFF))
         t = Regex.Replace(t, "\\(line|par)\b ?", vbLf)
         Return Regex.Replace(t, "\\[a-z]+-?\d* ?|[{}]", "")
     End Function
