@@ -3,21 +3,10 @@ Imports System.Reflection
 ' Fichier > Enregistrer sous puis Fichier > Ouvrir, comme frmSemelle les enchaîne.
 Public Class Fichiers
 
-    Private Sub Modele()
-        Variables_generales()
-        Semel = New clsSemelle With {.Defini = True, .type = 2, .bx = 2.6, .by = 0.9, .h = 0.9}
-        Semel.Chge.Add(New Charge With {.Num = 1, .N = 800, .Mx = 12})
-        Semel.Chge.Add(New Charge With {.Num = 2, .N = 300})
-        Pieu = New clsPieu With {.Øpieu = 0.6, .pieuLx = 1.8}
-        Combinaisons = New List(Of Combinaison) From {
-            New Combinaison With {.Type = 1, .Num = 1, .Charge = 1, .Pond = 1.35},
-            New Combinaison With {.Type = 1, .Num = 1, .Charge = 2, .Pond = 1.5}}
-    End Sub
-
     <Fact>
     Public Sub Enregistrer_sous_un_autre_dossier_puis_ouvrir_rend_le_modele()
-        Dim chemin = Dossier.Vide()
-        Modele()
+        Modele.Poser(2, 1)
+        Dim chemin = Directory.GetCurrentDirectory()
         Directory.CreateDirectory(Path.Combine(chemin, "Autre"))
         ' Chemin tel que le donne la boîte de dialogue de Mono, avec des '/'.
         Aff.FileName = chemin & "/Autre/Projet 1.txt"
@@ -38,21 +27,19 @@ Public Class Fichiers
         Assert.Equal(2.6, Semel.bx)
         Assert.Equal(1.8, Pieu.pieuLx)
         Assert.Equal(2, Semel.Chge.Count)
-        Assert.Equal(12.0, Semel.Chge(0).Mx)
-        Assert.Equal(300.0, Semel.Chge(1).N)
-        Assert.Equal(2, Combinaisons.Count)
+        Assert.Equal(0.5, Semel.Chge(1).N)
+        Assert.Equal(4, Combinaisons.Count)
         Assert.Equal(1.5, Combinaisons(1).Pond)
         Assert.Equal(Path.Combine(chemin, "Data"), Aff.msgData.Replace("\", "/"))
     End Sub
 
     <Fact>
     Public Sub Nouveau_apres_un_calcul_redessine_les_donnees()
-        Dim chemin = Dossier.Vide()
-        Directory.CreateDirectory(Path.Combine(chemin, "Aide"))
+        Modele.Poser(2, 1)
+        Directory.CreateDirectory("Aide")
         Dim f As New frmSemelle
         f.Show()
         Application.DoEvents()
-        Modele()
         ' Après un calcul, la fenêtre active est le dessin.
         Dim d As New frmDessin With {.MdiParent = f}
         d.Show()
