@@ -263,6 +263,9 @@ Public Class frmConfig
             ChkbEN1536.Checked = False
         End If
 
+        'Reco Fr
+        ChkbReco_Fr.Checked = Aff.Reco_Fr
+
         'Editeur
         Select Case Aff.Editeur
             Case 1

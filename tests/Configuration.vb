@@ -62,6 +62,11 @@ Public Class Configuration
         Assert.Equal(0.5, Poto.amorce, 9)
         Assert.Equal(0.6, Pieu.amorce, 9)
         Assert.Equal(0.7, Barrette.amorce, 9)
+        'Configuration rouverte: la case Reco Fr montre la valeur relue
+        Dim c2 As New frmConfig
+        c2.Show()
+        Assert.False(c2.ChkbReco_Fr.Checked)
+        c2.Dispose()
         g.Dispose()
     End Sub
 
