@@ -274,21 +274,12 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         rtf.NewLine()
 
                         'longueur des barres
-                        Dim Lc As Double
 
                         ' diametre armature de construction inf
                         .Ha_Construct.ØHA = System.Math.Max(.CadreHA.ØHA, .LitSup(0).ØHA)
 
                         ' longueur de barre '
-                        Lc = (.bx - General.Pieu.pieuLx - General.Pieu.Øpieu) / 2
-
-                        ' Lc is the distance from the footing edge to the outer face of a pile.
-                        ' For example bx = 3.60 m, lt = 2.40 m and Ø = 0.60 m give Lc = 0.30 m. X1
-                        ' is Lc less 2 cm and X2 is bx - Lc plus 3 cm, each truncated to whole
-                        ' centimetres, so X1 = 0.28 m here. Nothing guards bx < lt + Ø, which
-                        ' makes Lc negative.
-                        .Ha_Construct.X1acier = (System.Math.Truncate(Lc * 100) - 2) / 100
-                        .Ha_Construct.X2acier = System.Math.Truncate((.bx - Lc + 0.03) * 100) / 100
+                        Positions_Ha_Construct()
 
                         ' The bar length is the span between the two truncated ends.
                         .Ha_Construct.Lacier1 = .Ha_Construct.X2acier - .Ha_Construct.X1acier
@@ -694,9 +685,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     Armature_secondaire_BT_2_pieux(i_nodur, Ym_st, Acier_Sup_ac, 0.9 * Z, bch, x1_pot, ααrad, Vth_BT, Vth_Fl, rtf)
 
                     ' The frames are laid between the outer pile faces, as in method 1.
-                    Dim Lc3 As Double = (.bx - General.Pieu.pieuLx - General.Pieu.Øpieu) / 2
-                    .Ha_Construct.X1acier = (System.Math.Truncate(Lc3 * 100) - 2) / 100
-                    .Ha_Construct.X2acier = System.Math.Truncate((.bx - Lc3 + 0.03) * 100) / 100
+                    Positions_Ha_Construct()
 
                     rtf.WriteStartGroup()
                     rtf.FontSize = 12
@@ -752,6 +741,25 @@ Partial Module Calcul_Semelle_Pieux_EC2
 
         End With
 
+    End Sub
+
+    ''' <summary>
+    ''' Positions of the construction bars, between the outer pile faces: method 1, method 3 and
+    ''' the column-bending path lay their frames over them.
+    ''' </summary>
+    Private Sub Positions_Ha_Construct()
+        With Semel
+            Dim Lc As Double
+            Lc = (.bx - General.Pieu.pieuLx - General.Pieu.Øpieu) / 2
+
+            ' Lc is the distance from the footing edge to the outer face of a pile.
+            ' For example bx = 3.60 m, lt = 2.40 m and Ø = 0.60 m give Lc = 0.30 m. X1
+            ' is Lc less 2 cm and X2 is bx - Lc plus 3 cm, each truncated to whole
+            ' centimetres, so X1 = 0.28 m here. Nothing guards bx < lt + Ø, which
+            ' makes Lc negative.
+            .Ha_Construct.X1acier = (System.Math.Truncate(Lc * 100) - 2) / 100
+            .Ha_Construct.X2acier = System.Math.Truncate((.bx - Lc + 0.03) * 100) / 100
+        End With
     End Sub
 
 End Module

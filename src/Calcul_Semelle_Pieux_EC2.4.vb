@@ -384,9 +384,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         TAh = System.Math.Max(TahH, TAhB)
 
                         ' The frames are laid between the outer pile faces, as in method 1.
-                        Dim Lc As Double = (.bx - General.Pieu.pieuLx - General.Pieu.Øpieu) / 2
-                        .Ha_Construct.X1acier = (System.Math.Truncate(Lc * 100) - 2) / 100
-                        .Ha_Construct.X2acier = System.Math.Truncate((.bx - Lc + 0.03) * 100) / 100
+                        Positions_Ha_Construct()
 
                         rtf.WriteStartGroup()
                         rtf.FontSize = 12
