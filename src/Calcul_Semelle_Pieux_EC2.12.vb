@@ -526,7 +526,6 @@ Partial Module Calcul_Semelle_Pieux_EC2
                                     .MetreArmaTotal += aci.MassVol * (nbar_enr * .CadreHA.Aire() * .CadreHA.LtEpingleY)
                                     .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += nbar_enr * .CadreHA.LtEpingleY
                                 Case 41
-                                    nbar_enr = .CadreHA.nAt * (.nepingleX + .nepingleY)
                                     .MetreArmaTotal += aci.MassVol * (.CadreHA.nAt * .CadreHA.Aire() * (.nepingleX * .CadreHA.LtEpingleX + .nepingleY * .CadreHA.LtEpingleY))
                                     .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += .CadreHA.nAt * (.nepingleX * .CadreHA.LtEpingleX + .nepingleY * .CadreHA.LtEpingleY)
                             End Select

@@ -1696,7 +1696,9 @@ noErr:
         End Try
 
         ' Every object is written beside the index file, where DeSerializeData reads it.
-        Dim Racine As String = Left(Aff.FileName, Math.Max(InStrRev(Aff.FileName, "\"), InStrRev(Aff.FileName, "/")) - 1)
+        Dim Fichier As String = Aff.FileName
+        Dim Racine As String = String.Empty
+        frmSemelle.Lecture_chaine(Fichier, Racine, True)
         SerializeSysKeys(Racine + "\" + fichier_Semel_msg + ".xml", Semel)
         SerializeSysKeys(Racine + "\" + fichier_Poto_msg + ".xml", Poto)
         SerializeSysKeys(Racine + "\" + fichier_Pieu_msg + ".xml", Pieu)

@@ -5,7 +5,6 @@ Public Class frmAide
         Dim Page As String = System.IO.Directory.GetCurrentDirectory().ToString + "\Aide\" + General.Aff.FichierAide.ToString + ".rtf"
         Try
             RtbAide.LoadFile(Page, RichTextBoxStreamType.RichText)
-            Me.Text = "Aide - " + RtbAide.Lines(0)
         Catch ex As Exception
             MessageBox.Show("Page d'aide introuvable : " + Page, "Aide", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.Close()

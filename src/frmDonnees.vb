@@ -535,11 +535,11 @@ Public Class frmDonnees
             Tv1.Nodes(i).Nodes.Add("Durabilité: ")
 
             With Semel
-                txt = "classe(s) d'exposition: "
-                If .XC1 = True Then txt = txt + "XC1 "
-                If .XC2 = True Then txt = txt + "XC2 "
-                If .XC3 = True Then txt = txt + "XC3 "
-                If .XC4 = True Then txt = txt + "XC4 "
+                txt = String.Empty
+                If .XC1 = True Then txt = "XC1 "
+                If .XC2 = True Then txt = "XC2 "
+                If .XC3 = True Then txt = "XC3 "
+                If .XC4 = True Then txt = "XC4 "
                 If .XD1 = True Then txt = txt + "XD1 "
                 If .XD2 = True Then txt = txt + "XD2 "
                 If .XD3 = True Then txt = txt + "XD3 "

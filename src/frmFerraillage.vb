@@ -38,7 +38,6 @@ Partial Public Class frmFerraillage
     Private Modele_Arma_1pieu_Ouverture As Integer
 
     Private Sub BtnAnnuler_Click(sender As Object, e As EventArgs) Handles BtnAnnuler.Click
-        ' Cancel never calls Lecture, so nothing on this form reaches the model.
         General.Semel.Modele_Arma_1pieu = Modele_Arma_1pieu_Ouverture
         Me.Dispose()
         Me.Close()

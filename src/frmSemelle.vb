@@ -172,10 +172,7 @@ Public Class frmSemelle
 
         Try
             Semel.Defini = False
-            ' A drawing left open would repaint from the bar lists emptied here.
-            For Each fd As Form In Me.MdiChildren
-                If TypeOf fd Is frmDessin Then fd.Close()
-            Next
+            Fermeture_Dessins()
 
             Semel = New clsSemelle
             Poto = New clsPoteau
@@ -223,10 +220,7 @@ Public Class frmSemelle
         Me.Text = "Semelle sur pieux en béton armé : [ aucun fichier chargé ]"
         ' Outside the Try, so the data form is redrawn even when the configuration fell back to
         ' defaults.
-        Dim ze As frmDonnees = frmDon
-        ze.Affichage_Données()
-        ze.Affichage_Charges()
-        ze.Pb1.Refresh()
+        Affichage_Donnees()
 
     End Sub
 
@@ -266,10 +260,7 @@ Public Class frmSemelle
 
                 'Affichage de la boite de dialogue
                 If (.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
-                    ' A drawing left open would repaint from the bar lists, which are not saved.
-                    For Each fd As Form In Me.MdiChildren
-                        If TypeOf fd Is frmDessin Then fd.Close()
-                    Next
+                    Fermeture_Dessins()
                     Semel = New clsSemelle
                     Poto = New clsPoteau
                     Pieu = New clsPieu
@@ -294,10 +285,7 @@ Public Class frmSemelle
                     If vrf = True Then
                         DeSerializeData(T2, vrf)
                         Me.Text = "Semelle sur pieux en béton armé : [" & T1 & " ]"
-                        Dim ze As frmDonnees = frmDon
-                        ze.Affichage_Données()
-                        ze.Affichage_Charges()
-                        ze.Pb1.Refresh()
+                        Affichage_Donnees()
                     Else
                         If Semel.Defini = False Then
                             Me.Text = "Semelle sur pieux en béton armé : [ aucun fichier de données ]"
@@ -337,7 +325,7 @@ Public Class frmSemelle
     ''' "Ex1.txt" and Racine = "C:\Proj\". A path with no separator leaves toto unchanged and Racine
     ''' empty. Verif is only ever set to False here, on an exception.
     ''' </summary>
-    Private Sub Lecture_chaine(ByRef toto As String, ByRef Racine As String, ByRef Verif As Boolean)
+    Friend Shared Sub Lecture_chaine(ByRef toto As String, ByRef Racine As String, ByRef Verif As Boolean)
         Try
             Dim nc As Integer
             Dim bz As Integer
@@ -492,27 +480,37 @@ Public Class frmSemelle
     Private Sub mnuGéométrie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGéométrie.Click
         frmGeom.Close()
         frmGeom.Show()
-        AddHandler frmGeom.Disposed, AddressOf Saisie_Fermee
+        AddHandler frmGeom.Disposed, AddressOf Affichage_Donnees
     End Sub
 
     ''' <summary>
-    ''' Under Mono the data view gets no Activated when an input form closes (the main window is
-    ''' not activated again, and its tree does not take the focus on a click), so its tree,
-    ''' table and sketch kept the data of before. Each input form redraws it when it is disposed.
+    ''' Redraws the data view: tree, loads table and sketch. New and Open call it, and each input
+    ''' form when it is disposed: under Mono the data view gets no Activated when an input form
+    ''' closes (the main window is not activated again, and its tree does not take the focus on a
+    ''' click).
     ''' </summary>
-    Private Sub Saisie_Fermee(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Affichage_Donnees()
         Dim ze As frmDonnees = frmDon
-        If ze Is Nothing OrElse ze.IsDisposed Then Exit Sub
         ze.Affichage_Données()
         ze.Affichage_Charges()
         ze.Pb1.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' Closes the drawings left open by New and Open: they would repaint from the bar lists,
+    ''' which are emptied and not saved.
+    ''' </summary>
+    Private Sub Fermeture_Dessins()
+        For Each fd As Form In Me.MdiChildren
+            If TypeOf fd Is frmDessin Then fd.Close()
+        Next
     End Sub
 
     Private Sub mnuCharge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharge.Click
         Try
             frmCharge.Close()
             frmCharge.Show()
-            AddHandler frmCharge.Disposed, AddressOf Saisie_Fermee
+            AddHandler frmCharge.Disposed, AddressOf Affichage_Donnees
         Catch ex As Exception
             ' Any exception while opening, including one raised while the form loads, is reported
             ' as missing definitions.
@@ -525,7 +523,7 @@ Public Class frmSemelle
         Try
             frmMateriaux.Close()
             frmMateriaux.Show()
-            AddHandler frmMateriaux.Disposed, AddressOf Saisie_Fermee
+            AddHandler frmMateriaux.Disposed, AddressOf Affichage_Donnees
         Catch ex As Exception
             MessageBox.Show("Affichage formulaire Matériaux impossible!" + System.Environment.NewLine + _
                             "Définitions manquantes.", "Affichage formulaire Matériaux", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -547,7 +545,7 @@ Public Class frmSemelle
         Try
             frmEnvironnement.Close()
             frmEnvironnement.Show()
-            AddHandler frmEnvironnement.Disposed, AddressOf Saisie_Fermee
+            AddHandler frmEnvironnement.Disposed, AddressOf Affichage_Donnees
         Catch ex As Exception
             MessageBox.Show("Affichage formulaire Environnement impossible!" + System.Environment.NewLine + _
                             "Définitions manquantes.", "Affichage formulaire Environnement", MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -23,64 +23,48 @@ Namespace To_Rtf
         Private ReadOnly _font As Font
         Private ReadOnly _body As New StringBuilder
         Private ReadOnly _couleurs As New List(Of Color)
-        Private _bold, _underline, _italic As Boolean
-        Private _fontSize As Single
         ' Ligne de tableau en cours: les cellules sont déclarées entre leurs textes, la ligne est donc
         ' gardée jusqu'à EndRow pour écrire d'abord les définitions (\cellx) puis les textes.
         Private _ligne As StringBuilder
         Private _definitions As StringBuilder
         Private _cellx As Integer
-        Private _genere As Boolean
 
         Public Sub New(ByVal writer As TextWriter, ByVal font As Font)
             _writer = writer
             _font = font
-            _fontSize = font.SizeInPoints
             _couleurs.Add(Color.Black)
         End Sub
 
         Private ReadOnly Property Sortie As StringBuilder
             Get
-                Return If(_ligne, _body)
+                If _ligne Is Nothing Then
+                    Return _body
+                Else
+                    Return _ligne
+                End If
             End Get
         End Property
 
-        Public Property Bold As Boolean
-            Get
-                Return _bold
-            End Get
+        Public WriteOnly Property Bold As Boolean
             Set(ByVal value As Boolean)
-                _bold = value
-                Sortie.Append(If(value, "\b ", "\b0 "))
+                If value Then Sortie.Append("\b ") Else Sortie.Append("\b0 ")
             End Set
         End Property
 
-        Public Property Underline As Boolean
-            Get
-                Return _underline
-            End Get
+        Public WriteOnly Property Underline As Boolean
             Set(ByVal value As Boolean)
-                _underline = value
-                Sortie.Append(If(value, "\ul ", "\ulnone "))
+                If value Then Sortie.Append("\ul ") Else Sortie.Append("\ulnone ")
             End Set
         End Property
 
-        Public Property Italic As Boolean
-            Get
-                Return _italic
-            End Get
+        Public WriteOnly Property Italic As Boolean
             Set(ByVal value As Boolean)
-                _italic = value
-                Sortie.Append(If(value, "\i ", "\i0 "))
+                If value Then Sortie.Append("\i ") Else Sortie.Append("\i0 ")
             End Set
         End Property
 
-        Public Property FontSize As Single
-            Get
-                Return _fontSize
-            End Get
+        Public WriteOnly Property FontSize As Single
             Set(ByVal value As Single)
-                _fontSize = value
                 Sortie.Append("\fs" & CInt(value * 2) & " ")
             End Set
         End Property
@@ -98,10 +82,12 @@ Namespace To_Rtf
                         s.Append("\line ")
                         If c = ChrW(13) AndAlso i + 1 < texte.Length AndAlso texte(i + 1) = ChrW(10) Then i += 1
                     Case Else
-                        If AscW(c) < 128 Then
+                        Dim code As Integer = AscW(c)
+                        If code < 128 Then
                             s.Append(c)
                         Else
-                            s.Append("\u").Append(CShort(AscW(c) - If(AscW(c) > 32767, 65536, 0))).Append("?"c)
+                            If code > 32767 Then code -= 65536
+                            s.Append("\u").Append(code).Append("?"c)
                         End If
                 End Select
                 i += 1
@@ -117,8 +103,11 @@ Namespace To_Rtf
         End Sub
 
         Public Sub NewParagraph(ByVal alignement As Align)
-            Dim code = If(alignement = Align.Center OrElse alignement = Align.centre, "\qc", "\ql")
-            Sortie.Append("\par\pard").Append(code).Append(" ")
+            If alignement = Align.Center OrElse alignement = Align.centre Then
+                Sortie.Append("\par\pard\qc ")
+            Else
+                Sortie.Append("\par\pard\ql ")
+            End If
         End Sub
 
         Public Sub WriteStartGroup()
@@ -141,13 +130,15 @@ Namespace To_Rtf
         ' Largeur en twips, couleur des bordures (ARGB), alignement vertical, épaisseurs des bordures haut, gauche, bas, droite.
         Public Sub DeclareCell(ByVal largeur As Integer, ByVal couleurBordure As Integer, ByVal vertical As VerticalAlign,
                                ByVal haut As Integer, ByVal gauche As Integer, ByVal bas As Integer, ByVal droite As Integer)
-            Dim couleur = Color.FromArgb(couleurBordure)
-            Dim indice = _couleurs.FindIndex(Function(c) c.ToArgb = couleur.ToArgb)
+            Dim indice As Integer = -1
+            For k = 0 To _couleurs.Count - 1
+                If _couleurs(k).ToArgb = couleurBordure Then indice = k
+            Next
             If indice < 0 Then
-                _couleurs.Add(couleur)
+                _couleurs.Add(Color.FromArgb(couleurBordure))
                 indice = _couleurs.Count - 1
             End If
-            _definitions.Append(If(vertical = VerticalAlign.v_center, "\clvertalc", "\clvertalt"))
+            If vertical = VerticalAlign.v_center Then _definitions.Append("\clvertalc") Else _definitions.Append("\clvertalt")
             Dim cotes = {"t", "l", "b", "r"}
             Dim epaisseurs = {haut, gauche, bas, droite}
             For k = 0 To 3
@@ -194,8 +185,6 @@ Namespace To_Rtf
         End Sub
 
         Public Sub Generate()
-            If _genere Then Return
-            _genere = True
             _writer.Write("{\rtf1\ansi\ansicpg1252\deff0\uc1{\fonttbl{\f0\froman\fcharset0 " & _font.Name & ";}}")
             _writer.Write("{\colortbl ;")
             For Each c In _couleurs

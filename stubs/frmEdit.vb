@@ -7,9 +7,11 @@ Namespace Editeur
     Public Class frmEdit
         Inherits Form
 
-        Private ReadOnly Texte As New RichTextBox With {.Dock = DockStyle.Fill, .ReadOnly = True}
+        Private ReadOnly Texte As New RichTextBox
 
         Public Sub New()
+            Texte.Dock = DockStyle.Fill
+            Texte.ReadOnly = True
             Controls.Add(Texte)
             Size = New Size(900, 700)
         End Sub

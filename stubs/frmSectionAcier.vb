@@ -7,18 +7,26 @@ Namespace Section_Acier
 
         Private ReadOnly Diametres As Double() = {6, 8, 10, 12, 14, 16, 20, 25, 32, 40}
         Private ReadOnly Nombres As New List(Of TextBox)
-        Private ReadOnly LblSection As New Label With {.AutoSize = True}
+        Private ReadOnly LblSection As New Label
 
         Public Sub New()
             Text = "Section d'une combinaison de barres HA"
             ClientSize = New Size(260, 30 * Diametres.Length + 50)
             For i = 0 To Diametres.Length - 1
-                Controls.Add(New Label With {.Text = "HA" & Diametres(i), .Location = New Point(12, 14 + 30 * i), .AutoSize = True})
-                Dim n As New TextBox With {.Location = New Point(80, 10 + 30 * i), .Width = 70, .Text = "0"}
+                Dim l As New Label
+                l.Text = "HA" & Diametres(i)
+                l.Location = New Point(12, 14 + 30 * i)
+                l.AutoSize = True
+                Controls.Add(l)
+                Dim n As New TextBox
+                n.Location = New Point(80, 10 + 30 * i)
+                n.Width = 70
+                n.Text = "0"
                 AddHandler n.TextChanged, AddressOf Calcul_Section
                 Nombres.Add(n)
                 Controls.Add(n)
             Next
+            LblSection.AutoSize = True
             LblSection.Location = New Point(12, 20 + 30 * Diametres.Length)
             Controls.Add(LblSection)
             Calcul_Section(Nothing, EventArgs.Empty)

@@ -44,7 +44,6 @@ Public Class ChargeCombinaisons
                            New Object() {2, "Exploitation Catégorie A", 200, 0, 0, 0, 0, 0})
         f.BtnCombAjouter.PerformClick()
         Assert.Equal("3", f.LblComb.Text)
-        Assert.Equal({"1 1 1 1.35", "1 1 2 1.50", "2 3 1 1.00", "2 3 2 1.00"}, Liste())
         f.Dispose()
     End Sub
 

@@ -3,11 +3,8 @@ Public Class Configuration
 
     <Fact>
     Public Sub La_configuration_sauvegardee_est_relue_entiere_au_demarrage_suivant()
-        Dim chemin = Dossier.Vide()
-        Directory.CreateDirectory(Path.Combine(chemin, "Aide"))
-        Dim f As New frmSemelle
-        f.Show()
-        Application.DoEvents()
+        Dim f = Dossier.Demarrer()
+        Dim chemin = Directory.GetCurrentDirectory()
 
         'Saisie de toutes les valeurs du fichier ini, puis Sauvegarder
         Dim c As New frmConfig
@@ -72,11 +69,7 @@ Public Class Configuration
 
     <Fact>
     Public Sub La_modelisation_garde_la_seule_classe_choisie_et_la_vue_des_donnees_la_montre()
-        Dim chemin = Dossier.Vide()
-        Directory.CreateDirectory(Path.Combine(chemin, "Aide"))
-        Dim f As New frmSemelle
-        f.Show()
-        Application.DoEvents()
+        Dim f = Dossier.Demarrer()
 
         'Semelle définie par Géométrie, XC2 choisie lors d'une Modélisation précédente
         Semel.type = 1
@@ -100,7 +93,7 @@ Public Class Configuration
         Dim d As frmDonnees = f.MdiChildren(0)
         Dim durabilite = d.Tv1.Nodes(3).Nodes(1)
         Assert.Equal("Durabilité: ", durabilite.Text)
-        Assert.Equal("classe(s) d'exposition: XC4 ", durabilite.Nodes(0).Text)
+        Assert.Equal("XC4 ", durabilite.Nodes(0).Text)
         Assert.Equal(" enrobage calculé à partir de sa classe d'exposition.", durabilite.Nodes(1).Text)
         f.Dispose()
     End Sub

@@ -8,17 +8,24 @@ Public Module Dossier
         Directory.SetCurrentDirectory(chemin)
         Return chemin
     End Function
+
+    ''' <summary>Démarrage du programme dans un dossier vide, Aide.zip fait par la compilation posé
+    ''' à côté comme au premier démarrage.</summary>
+    Public Function Demarrer() As frmSemelle
+        Dim chemin = Vide()
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Aide.zip"), Path.Combine(chemin, "Aide.zip"))
+        Dim f As New frmSemelle
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
 End Module
 
 Public Class Demarrage
     <Fact>
     Public Sub Le_demarrage_cree_les_dossiers_et_le_fichier_ini_et_ouvre_les_donnees()
-        Dim chemin = Dossier.Vide()
-        ' Aide.zip fait par la compilation, posé à côté de l'exe comme au premier démarrage
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Aide.zip"), Path.Combine(chemin, "Aide.zip"))
-        Dim f As New frmSemelle
-        f.Show()
-        Application.DoEvents()
+        Dim f = Dossier.Demarrer()
+        Dim chemin = Directory.GetCurrentDirectory()
         Assert.True(Directory.Exists(Path.Combine(chemin, "Data")))
         Assert.True(Directory.Exists(Path.Combine(chemin, "Note_de_calcul")))
         Assert.True(File.Exists(Path.Combine(chemin, "cfg_SemellePieux_EC2.ini")))

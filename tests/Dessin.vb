@@ -3,11 +3,11 @@ Public Class Dessin
     ' 1 pieu, méthode 2, modèle 3 (deux demi-paniers): le moteur ne dimensionne pas LitInf, LitInf_Y
     ' ni LitSup, que lisait Armatures_Coupe_1Pieu_2demiPanier. 2 pieux, méthode 1: le cas courant.
     <Theory>
-    <InlineData(1, 2, 3)>
-    <InlineData(2, 1, 4)>
-    Public Sub Le_dessin_d_une_semelle_calculee_se_trace_sur_une_image(ByVal nbPieux As Integer, ByVal methode As Integer, ByVal modeleArmatures As Integer)
+    <InlineData(1, 2)>
+    <InlineData(2, 1)>
+    Public Sub Le_dessin_d_une_semelle_calculee_se_trace_sur_une_image(ByVal nbPieux As Integer, ByVal methode As Integer)
         Modele.Poser(nbPieux, methode)
-        Semel.Modele_Arma_1pieu = modeleArmatures
+        Semel.Modele_Arma_1pieu = 3 'lu pour 1 pieu seulement
         Modele.Note()
         Using bmp As New Drawing.Bitmap(1250, 890), g = Drawing.Graphics.FromImage(bmp)
             g.Clear(Drawing.Color.White)

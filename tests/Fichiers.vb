@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Fichier > Enregistrer sous puis Fichier > Ouvrir, comme frmSemelle les enchaîne.
 Public Class Fichiers
 
@@ -16,11 +14,11 @@ Public Class Fichiers
         Semel = New clsSemelle : Pieu = New clsPieu : Aff = New clsAffaire
         Combinaisons.Clear()
         Aff.FileName = chemin & "/Autre/Projet 1.txt"
-        Dim args As Object() = {Aff.FileName, String.Empty, True}
-        GetType(frmSemelle).GetMethod("Lecture_chaine", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(New frmSemelle, args)
-        Assert.Equal("Projet 1.txt", args(0))
+        Dim T1 As String = Aff.FileName, T2 As String = String.Empty
+        frmSemelle.Lecture_chaine(T1, T2, True)
+        Assert.Equal("Projet 1.txt", T1)
         Dim vrf As Boolean = True
-        DeSerializeData(args(1), vrf)
+        DeSerializeData(T2, vrf)
 
         Assert.True(Semel.Defini)
         Assert.Equal(2, Semel.type)
@@ -36,10 +34,7 @@ Public Class Fichiers
     <Fact>
     Public Sub Nouveau_apres_un_calcul_redessine_les_donnees()
         Modele.Poser(2, 1)
-        Directory.CreateDirectory("Aide")
-        Dim f As New frmSemelle
-        f.Show()
-        Application.DoEvents()
+        Dim f = Dossier.Demarrer()
         ' Après un calcul, la fenêtre active est le dessin.
         Dim d As New frmDessin With {.MdiParent = f}
         d.Show()

@@ -41,10 +41,8 @@ Public Module Modele
         End If
     End Sub
 
-    ''' <summary>La note telle qu'écrite dans le fichier .rtf par le dernier appel de Note().</summary>
-    Public Rtf As String
-
-    ''' <summary>Texte de la note (RTF dépouillé) écrite comme par Calcul.</summary>
+    ''' <summary>Texte de la note écrite comme par Calcul: RTF dépouillé, une tabulation après chaque
+    ''' cellule de tableau, [image] pour chaque image.</summary>
     Public Function Note() As String
         Dim sw As New StringWriter
         Dim rw As New To_Rtf.RtfAnsiTextWriter(sw, New Drawing.Font(Drawing.FontFamily.GenericSerif, 12))
@@ -54,9 +52,9 @@ Public Module Modele
         Calcul_Semelle_Pieux_EC2.Calcul_Semelle_Sur_Pieux_Suivant_EC2(1, Verif, rw) ' 1 comme frmSemelle
         Assert.True(Verif)
         rw.Generate()
-        Rtf = sw.ToString()
-        Dim t = Regex.Replace(Regex.Replace(Rtf, "\{\\pict[^}]*\}", ""), "\\u(-?\d+)\?", Function(m) ChrW(CInt(m.Groups(1).Value) And &HFFFF))
+        Dim t = Regex.Replace(Regex.Replace(sw.ToString(), "\{\\pict[^}]*\}", "[image]"), "\\u(-?\d+)\?", Function(m) ChrW(CInt(m.Groups(1).Value) And &HFFFF))
         t = Regex.Replace(t, "\\(line|par)\b ?", vbLf)
+        t = Regex.Replace(t, "\\cell\b ?", vbTab)
         Return Regex.Replace(t, "\\[a-z]+-?\d* ?|[{}]", "")
     End Function
 

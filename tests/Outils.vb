@@ -1,10 +1,7 @@
 Public Class Outils
     <Fact>
     Public Sub Affichage_masque_et_montre_la_barre_d_outils_et_la_barre_d_etat()
-        Dim chemin = Dossier.Vide()
-        Directory.CreateDirectory(Path.Combine(chemin, "Aide"))
-        Dim f As New frmSemelle
-        f.Show()
+        Dim f = Dossier.Demarrer()
         f.MnuBarreOutils.PerformClick()
         Assert.False(f.ToolStrip.Visible)
         f.MnuBarreEtat.PerformClick()
