@@ -1,7 +1,8 @@
 ' Stand-in for the outside library Editeur, which can't be had here: a read-only window that shows
 ' an RTF file, with the one member that the program calls. Mono's RichTextBox cannot place a
 ' second picture (it throws while reading), so a note with several pictures is shown without
-' them; the file itself keeps them.
+' them; the file itself keeps them. The text is put in once the window is shown: a second
+' RichTextBox given its text before its window exists throws in Mono.
 Namespace Editeur
 
     Public Class frmEdit
@@ -20,9 +21,9 @@ Namespace Editeur
             Dim rtf As String = IO.File.ReadAllText(chemin)
             Dim image As New System.Text.RegularExpressions.Regex("\{\\pict[^}]*\}")
             If image.Matches(rtf).Count > 1 Then rtf = image.Replace(rtf, "")
-            Texte.Rtf = rtf
             Text = IO.Path.GetFileName(chemin)
             Show()
+            Texte.Rtf = rtf
         End Sub
 
     End Class
