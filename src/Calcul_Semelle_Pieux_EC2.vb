@@ -269,7 +269,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     If Math.Min(.bx, .by) <= .h / 2 Then
                         rtf.WriteString("b < H/2 → Région à discontinuité partielle - application de l'équation (6.58)")
                         rtf.NewLine()
-                        H_Bielle = 0.25 * F_max * Math.Max(1 - .bx / Poto.px, 1 - .by / Poto.py)
+                        H_Bielle = 0.25 * F_max * Math.Max(1 - Poto.px / .bx, 1 - Poto.py / .by)
                     Else
                         rtf.WriteString("b > H/2 → Région à discontinuité totale - application de l'équation (6.59) corrigée")
                         rtf.NewLine()

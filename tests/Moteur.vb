@@ -87,6 +87,16 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Un_pieu_bielle_tirant_semelle_etroite_equation_6_58()
+        ' b = 0,60 <= H/2 = 0,625: T = ¼·(1 − 0,30/0,60)·2100 = 262,50 kN, As = 0,2625/434,8 = 6,04 cm².
+        Modele.Poser(1, 1)
+        Semel.bx = 0.6 : Semel.by = 0.6 : Semel.h = 1.25 : Poto.px = 0.3 : Poto.py = 0.3 : Pieu.Øpieu = 0.4
+        Dim t = Note()
+        Assert.Contains("T : 262,50 kN", t)
+        Assert.Contains("As = 6,04 cm²", t)
+    End Sub
+
+    <Fact>
     Public Sub Un_pieu_semelle_sur_rocher_sans_passer_par_Ferraillage()
         Modele.Poser(1, 2)
         Assert.Contains("7 cadres HA8 pour une section totale de 7,04 cm²", Note())
