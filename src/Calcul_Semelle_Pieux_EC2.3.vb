@@ -731,9 +731,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     rtf.NewLine()
                     rtf.NewLine()
 
-                    ' Only the heading and the explanatory text are written for this section. No
-                    ' transverse steel is sized on this path.
                     rtf.WriteEndGroup()
+                    Armature_secondaire_Transversale_BT_2_pieux(i_noappui, Zm_st, 0.9 * Z, bch, ααrad, Vtrans_sec, rtf)
+                    FerraillageHA_Transversal_Secondaire(Vtrans_sec, rtf)
 
                 Case 4 'Méthode libre non retenue
 

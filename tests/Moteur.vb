@@ -133,6 +133,13 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_bielle_tirant_armatures_transversales()
+        ' Chapitre 8: T = 131,2 kN sur 0,32 m, soit 9,45 cm²/ml, repris par des épingles HA10.
+        Modele.Poser(2, 3)
+        Assert.Contains("Soit un total de 30 épingles HA 10 avec 5 rangs de 6 épingles chacunes.", Note())
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_poteau_flechi_bielles()
         Modele.Poser(2, 1, 150, 105)
         Assert.Contains("R max : 1,250 MN", Note())
