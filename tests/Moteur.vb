@@ -117,6 +117,15 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_metre_compte_les_epingles_des_cadres_verticaux()
+        ' HA10 (colonnes HA6 vide, HA8, HA10): 10 cadres × 4,04 + 10 × 3 épingles × 1,12 + 4 cadres
+        ' à plat × 6,56 + 24 épingles transversales × 1,148 = 127,80 m (94,20 m sans les 30 épingles).
+        Modele.Poser(2, 1)
+        Note()
+        Assert.Contains("Longueur (m)\cell \pard\intbl \cell \pard\intbl 17,53\cell \pard\intbl 127,80\cell", Modele.Rtf)
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_recommandations_pieu_sous_1_10_MN_cadres_HA10()
         Modele.Poser(2, 2)
         Dim t = Note()
