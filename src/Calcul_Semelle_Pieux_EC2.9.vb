@@ -64,15 +64,15 @@ Partial Module Calcul_Semelle_Pieux_EC2
             αO = Math.Atan(hp / (Lpieu / 2 - Lpieu_Poteau))
 
             ' αO is measured from the horizontal, so dividing by sin²αO raises both stresses.
-            ' Example: RmaxU 1.0 MN, pile Ø 0.60 (0.283 m²) and αO 45° give σ = 2/(0.283 × 0.5) =
-            ' 14.1 MPa.
+            ' Example: RmaxU 1.0 MN, pile Ø 0.60 (0.283 m²) and αO 45° give σ = 1/(0.283 × 0.5) =
+            ' 7.07 MPa.
             rtf.WriteStartGroup()
             rtf.FontSize = 12
             rtf.FontSize = 9
 
 
             '* Contrainte de compression en tête de pieu 
-            σ = 2 * RmaxU / (Apieu * Math.Sin(αO) ^ 2)
+            σ = RmaxU / (Apieu * Math.Sin(αO) ^ 2)
             rtf.WriteString("Contrainte de compression au niveau de la tête de pieu σ = " & σ.ToString("#0.00") & " Mpa ")
 
             'Si contrainte sur la bielle > 0.9*fck
@@ -102,8 +102,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     A2 = Math.PI * Poto.px ^ 2 / 4
             End Select
             σ2 = NmaxU / (A2 * Math.Sin(αO) ^ 2)
-            ' Under the column the whole NmaxU acts on A2, without the factor 2 used at the pile
-            ' head.
+            ' Under the column the whole NmaxU (both piles, 2 × RmaxU) acts on A2.
             rtf.WriteString("Contrainte de compression sous la base du poteau σ = " & σ2.ToString("#0.00") & " Mpa ")
 
             'Si contrainte sur la bielle > 3.3*fck alors la semelle est mal dimensionnée (dimensions trop faibles)

@@ -134,6 +134,14 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_recommandations_contrainte_en_tete_de_pieu()
+        ' σ = RmaxU/(Apieu·sin²αO): hp = 1,00 − 0,065 − 0,015 = 0,92 m, tan αO = 0,92/(0,90 − 0,45/4)
+        ' = 1,168, sin²αO = 0,577, Apieu = π·0,60²/4 = 0,283 m², σ = 1,050/(0,283 × 0,577) = 6,43 MPa.
+        Modele.Poser(2, 2)
+        Assert.Contains("tête de pieu σ = 6,43 Mpa", Note())
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_bielle_tirant_metre_sans_cadres_horizontaux()
         Modele.Poser(2, 3)
         Dim t = Note()
