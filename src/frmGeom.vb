@@ -532,7 +532,7 @@ Public Class frmGeom
                             Dim hauteur_superflue As Double = (1.43 * ((General.Pieu.pieuLx / 2) - General.Poto.px / 4)) + .enrInf + 0.01
                             hauteur_superflue = .h - hauteur_superflue
                             message &= "La hauteur de la semelle est trop importante par rapport à celle préconisée par la méthode des Recommandations Professionnelles." & System.Environment.NewLine _
-                            & "La hauteur de la semelle renseignée est de " & (.h * 100).ToString("#0.00") & " m et la hauteur superflue de " & (hauteur_superflue * 100).ToString("#0.00") & " m." & System.Environment.NewLine _
+                            & "La hauteur de la semelle renseignée est de " & (.h * 100).ToString("#0.00") & " cm et la hauteur superflue de " & (hauteur_superflue * 100).ToString("#0.00") & " cm." & System.Environment.NewLine _
                             & "Cette hauteur superflue ne sera pas gérée dans les calculs." & System.Environment.NewLine
                             Correction = False
                         End If
