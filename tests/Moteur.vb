@@ -85,6 +85,16 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Un_pieu_bielle_tirant_semelle_etroite_equation_6_58()
+        ' b = 0,60 <= H/2 = 0,625: T = ¼·(1 − 0,30/0,60)·2100 = 262,50 kN, As = 0,2625/434,8 = 6,04 cm².
+        Modele.Poser(1, 1)
+        Semel.bx = 0.6 : Semel.by = 0.6 : Semel.h = 1.25 : Poto.px = 0.3 : Poto.py = 0.3 : Pieu.Øpieu = 0.4
+        Dim t = Note()
+        Assert.Contains("T : 262,50 kN", t)
+        Assert.Contains("As = 6,04 cm²", t)
+    End Sub
+
+    <Fact>
     Public Sub Un_pieu_semelle_sur_rocher_sans_passer_par_Ferraillage()
         Modele.Poser(1, 2)
         Assert.Contains("7 cadres HA8 pour une section totale de 7,04 cm²", Note())
@@ -105,6 +115,15 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_metre_compte_les_epingles_des_cadres_verticaux()
+        ' HA10 (colonnes HA6 vide, HA8, HA10): 10 cadres × 4,04 + 10 × 3 épingles × 1,12 + 4 cadres
+        ' à plat × 6,56 + 24 épingles transversales × 1,148 = 127,80 m (94,20 m sans les 30 épingles).
+        Modele.Poser(2, 1)
+        Note()
+        Assert.Contains("Longueur (m)\cell \pard\intbl \cell \pard\intbl 17,53\cell \pard\intbl 127,80\cell", Modele.Rtf)
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_recommandations_pieu_sous_1_10_MN_cadres_HA10()
         Modele.Poser(2, 2)
         Dim t = Note()
@@ -113,11 +132,26 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_recommandations_contrainte_en_tete_de_pieu()
+        ' σ = RmaxU/(Apieu·sin²αO): hp = 1,00 − 0,065 − 0,015 = 0,92 m, tan αO = 0,92/(0,90 − 0,45/4)
+        ' = 1,168, sin²αO = 0,577, Apieu = π·0,60²/4 = 0,283 m², σ = 1,050/(0,283 × 0,577) = 6,43 MPa.
+        Modele.Poser(2, 2)
+        Assert.Contains("tête de pieu σ = 6,43 Mpa", Note())
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_bielle_tirant_metre_sans_cadres_horizontaux()
         Modele.Poser(2, 3)
         Dim t = Note()
         Assert.Contains("As = 23,48 cm²", t)
         Assert.Contains("Quantitatif des armatures par diamètre HA", t)
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_bielle_tirant_armatures_transversales()
+        ' Chapitre 8: T = 131,2 kN sur 0,32 m, soit 9,45 cm²/ml, repris par des épingles HA10.
+        Modele.Poser(2, 3)
+        Assert.Contains("Soit un total de 30 épingles HA 10 avec 5 rangs de 6 épingles chacunes.", Note())
     End Sub
 
     <Fact>
