@@ -119,8 +119,7 @@ Public Class Moteur
         ' HA10 (colonnes HA6 vide, HA8, HA10): 10 cadres × 4,04 + 10 × 3 épingles × 1,12 + 4 cadres
         ' à plat × 6,56 + 24 épingles transversales × 1,148 = 127,80 m (94,20 m sans les 30 épingles).
         Modele.Poser(2, 1)
-        Note()
-        Assert.Contains("Longueur (m)\cell \pard\intbl \cell \pard\intbl 17,53\cell \pard\intbl 127,80\cell", Modele.Rtf)
+        Assert.Contains("Longueur (m)" & vbTab & vbTab & "17,53" & vbTab & "127,80" & vbTab, Note())
     End Sub
 
     <Fact>
