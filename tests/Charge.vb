@@ -39,7 +39,7 @@ Public Class ChargeCombinaisons
     End Sub
 
     <Fact>
-    Public Sub Ajouter_sur_la_combinaison_1_garde_les_autres_et_prend_le_numero_suivant()
+    Public Sub Ajouter_sur_la_combinaison_1_prend_le_numero_suivant_la_plus_grande_ELU_ou_ELS()
         Dim f = Formulaire(New Object() {1, "Permanente", 500, 0, 0, 0, 0, 0},
                            New Object() {2, "Exploitation Catégorie A", 200, 0, 0, 0, 0, 0})
         f.BtnCombAjouter.PerformClick()
