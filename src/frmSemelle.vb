@@ -478,6 +478,7 @@ Public Class frmSemelle
     ''' whose Load runs again. The other input forms and Configuration follow the same pattern.
     ''' </summary>
     Private Sub mnuGéométrie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGéométrie.Click
+        Fermeture_Dessins()
         frmGeom.Close()
         frmGeom.Show()
         AddHandler frmGeom.Disposed, AddressOf Affichage_Donnees
@@ -497,13 +498,18 @@ Public Class frmSemelle
     End Sub
 
     ''' <summary>
-    ''' Closes the drawings left open by New and Open: they would repaint from the bar lists,
-    ''' which are emptied and not saved.
+    ''' Closes the drawings left open by New, Open, Géométrie, Ferraillage and Modélisation: they
+    ''' would repaint from the bar lists of the last calculation, which no longer fit the data.
+    ''' Résultats stays disabled and printing off until the next calculation.
     ''' </summary>
     Private Sub Fermeture_Dessins()
         For Each fd As Form In Me.MdiChildren
             If TypeOf fd Is frmDessin Then fd.Close()
         Next
+        Affichage_Impression = 0
+        mnuRésultats.Enabled = False
+        PrintToolStripButton.Visible = False
+        PrintPreviewToolStripButton.Visible = False
     End Sub
 
     Private Sub mnuCharge_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCharge.Click
@@ -532,6 +538,7 @@ Public Class frmSemelle
 
     End Sub
     Private Sub FerraillageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFerraillage.Click
+        Fermeture_Dessins()
         Try
             frmFerraillage.Close()
             frmFerraillage.Show()
@@ -542,6 +549,7 @@ Public Class frmSemelle
 
     End Sub
     Private Sub EnvironnementToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuModelisation.Click
+        Fermeture_Dessins()
         Try
             frmEnvironnement.Close()
             frmEnvironnement.Show()
@@ -984,7 +992,7 @@ Public Class frmSemelle
                                 ' Both heights are multiplied by 100 before formatting, so h =
                                 ' 0.86 is printed as 86.00.
                                 messg = messg + "La hauteur de la semelle n'est pas compatible avec la méthode des Recommandations Professionnelles." + System.Environment.NewLine + _
-                                        "La hauteur de la semelle renseignée est de " + (.h * 100).ToString("#0.00") + " m, elle devrait être au minimum de " + (dm * 100).ToString("#0.00") + " m." + System.Environment.NewLine
+                                        "La hauteur de la semelle renseignée est de " + (.h * 100).ToString("#0.00") + " cm, elle devrait être au minimum de " + (dm * 100).ToString("#0.00") + " cm." + System.Environment.NewLine
                             End If
                         ' Slenderness is the pile spacing over a lever arm of 0.9·h. Example:
                         ' pieuLx = 1.80 and h = 1.00 give 1.80 / 0.90 = 2.0, which is accepted. h
@@ -1130,7 +1138,7 @@ Public Class frmSemelle
                             If d < Pieu.pieuLx / 2 - Poto.px / 4 Then
                                 dm = Pieu.pieuLx / 2 - Poto.px / 4 + .enrInf + 0.01
                                 messg = messg + "La hauteur de la semelle n'est pas compatible avec la méthode des Recommandations Professionnelles." + System.Environment.NewLine + _
-                                "La hauteur de la semelle renseignée est de " + (.h * 100).ToString("#0.00") + " m, elle devrait être au minimum de " + (dm * 100).ToString("#0.00") + " m." + System.Environment.NewLine
+                                "La hauteur de la semelle renseignée est de " + (.h * 100).ToString("#0.00") + " cm, elle devrait être au minimum de " + (dm * 100).ToString("#0.00") + " cm." + System.Environment.NewLine
                             End If
                             Select Case .Cadre_Modele
                                 Case 1 'Epingles

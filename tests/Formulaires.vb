@@ -1,4 +1,4 @@
-' Géométrie et Matériaux ouverts par leur menu et validés par OK, comme l'utilisateur les saisit.
+' Géométrie, Matériaux et Modélisation ouverts par leur menu et validés par OK, comme l'utilisateur les saisit.
 Public Class Formulaires
 
     <Fact>
@@ -33,6 +33,22 @@ Public Class Formulaires
         m.BtnOK.PerformClick()
         Assert.True(m.IsDisposed)
         Assert.Equal(30, bet.fck)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Modelisation_ferme_le_dessin_du_dernier_calcul()
+        Modele.Poser(2, 1)
+        Dim f = Dossier.Demarrer()
+        ' Après un calcul: le dessin ouvert, Résultats actif.
+        Dim d As New frmDessin With {.MdiParent = f}
+        d.Show()
+        f.mnuRésultats.Enabled = True
+        f.mnuModelisation.Enabled = True
+        f.mnuModelisation.PerformClick()
+        ' Le dessin se redessinerait à partir des listes de barres d'une autre méthode.
+        Assert.True(d.IsDisposed)
+        Assert.False(f.mnuRésultats.Enabled)
         f.Dispose()
     End Sub
 End Class
