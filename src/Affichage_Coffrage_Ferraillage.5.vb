@@ -737,7 +737,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                 Nomenclature_Epingle(g, origineX, origineY, largeurN1, largeurN2, largeurArmatures, largeurFormes, hauteur_ligne, hauteur_titre, _
                                                             N, Support, pen, Brush, Font, TextArma, Lepingle, Esp_epingle)
                             Case 2
-                                TextArma = .CadreHA.nepingleX.ToString("#0") & " x " & .CadreHA.nepingleY.ToString("#0") & " étriers HA" _
+                                TextArma = .CadreHA.nAt.ToString("#0") & " x " & .CadreHA.nepingleY.ToString("#0") & " étriers HA" _
                                          & (.CadreHA.ØHA * 1000).ToString("#0") & " x " & (.CadreHA.LtEpingleY * 100).ToString("#0")
                                 Dim Lepingle As Double = Math.Truncate((.h - .enrInf - .enrSup + 0.01) * 100) / 100
                                 ' Same allowance as for the pins of model 1, except that the last

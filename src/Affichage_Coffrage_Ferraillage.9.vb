@@ -458,7 +458,7 @@ Partial Module Affichage_Coffrage_Ferraillage
 
                 If .Ha_Construct.nbar > 0 Then ssAcad += 1
 
-                If (.Cadre_Modele = 1) Then
+                If (.Cadre_Modele < 3) Then
                     ssAcad += 2
                 Else
                     ssAcad += 1

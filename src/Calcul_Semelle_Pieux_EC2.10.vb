@@ -170,6 +170,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             End If
 
             'Longueur L2 partie cintrée
+            Semel.LitInf(nLit).Angle = aci.angl_Arma
             angle = aci.angl_Arma * PI / 180
             ' r is reused as the bend radius to the bar axis, and l2 is the arc length. At 45°, a
             ' mandrel of 0.16 m and φ = 0.020 m give 0.785 × 0.09 ≈ 0.071 m.

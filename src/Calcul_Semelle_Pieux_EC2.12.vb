@@ -591,7 +591,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         .MetreLongAcier(Indice_Acier(.Ha_Construct.ØHA)) += .Ha_Construct.nbar * .Ha_Construct.Lacier1
                     End If
                     .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += .CadreHA.nAt * .CadreHA.LtCadre
-                    If .Cadre_Modele = 1 Then .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += .CadreHA.nAt * .CadreHA.nepingleY * .CadreHA.LtEpingleY
+                    If .Cadre_Modele < 3 Then .MetreLongAcier(Indice_Acier(.CadreHA.ØHA)) += .CadreHA.nAt * .CadreHA.nepingleY * .CadreHA.LtEpingleY
 
                     ' Only methods 1 and 3 add horizontal frames and transverse pins, when sized.
                     ' Methods 2 and 4 add none.
@@ -614,7 +614,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         .MetreArmaTotal += aci.MassVol * .Ha_Construct.Aire() * .Ha_Construct.Lacier1
                     End If
                     .MetreArmaTotal += aci.MassVol * .CadreHA.nAt * .CadreHA.Aire() * .CadreHA.LtCadre
-                    If .Cadre_Modele = 1 Then .MetreArmaTotal += aci.MassVol * .CadreHA.nAt * .CadreHA.nepingleY * .CadreHA.Aire() * .CadreHA.LtEpingleY
+                    If .Cadre_Modele < 3 Then .MetreArmaTotal += aci.MassVol * .CadreHA.nAt * .CadreHA.nepingleY * .CadreHA.Aire() * .CadreHA.LtEpingleY
 
                     Select Case .Methode_de_Calcul
 

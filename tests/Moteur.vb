@@ -123,6 +123,19 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_metre_compte_les_etriers_des_cadres_verticaux()
+        ' Ferraillage, Armatures transversales: Étriers. HA10: 8 cadres et 8 x 1 étriers de 2,05 m,
+        ' 78,78 m et 88,1 kg en tout (62,38 m et 78,0 kg sans les étriers).
+        Modele.Poser(2, 1)
+        Semel.by = 0.9 : Poto.px = 0.4 : Poto.py = 0.4 : Semel.Chge(0).N = 0.6 : Semel.Chge(1).N = 0.3 : Semel.PoidsPropre = True
+        Semel.Cadre_Modele = 2
+        Dim t = Note()
+        Assert.Contains("8 x 1 étriers HA10", t)
+        Assert.Contains("Longueur (m)" & vbTab & vbTab & "12,47" & vbTab & "78,78" & vbTab, t)
+        Assert.Contains("Armatures – masse totale  (kg)" & vbTab & "88,1", t)
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_recommandations_pieu_sous_1_10_MN_cadres_HA10()
         Modele.Poser(2, 2)
         Dim t = Note()
