@@ -83,7 +83,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                         End Select
                     Case 2
                         Select Case Support
-                            Case 1
+                            Case 1, 2
                                 Xdeb = Largeur / 2
                                 Xfin = Xdeb + Dcercle / 2
                             Case 3
@@ -92,7 +92,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                         End Select
                     Case 3
                         Select Case Support
-                            Case 1
+                            Case 1, 2
                                 Xdeb = Largeur / 2 + 2 * Dcercle
                                 Xfin = Xdeb + Dcercle / 2
                             Case 3
@@ -190,7 +190,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 C = Format(Repere, "##")
                 mypen.DashStyle = Drawing2D.DashStyle.Dot
                 Select Case .type
-                    Case 2, 4
+                    Case 1, 2, 4
                         Ymax = Oriy + redw * Pieu.amorce + coef
                     Case 3
                         Ymax = Oriy + redw * Barrette.amorce + coef
@@ -203,7 +203,8 @@ Partial Module Affichage_Coffrage_Ferraillage
                 g.DrawLine(mypen, Xdeb, Ymax, Xfin, Ymax)
                 mypen.DashStyle = Drawing2D.DashStyle.Solid
                 g.DrawEllipse(mypen, Xfin - Dcercle, CSng(Ymax - Dcercle / 2), Dcercle, Dcercle)
-                Xdeb = Xfin - Dcercle + w.Width / 2
+                w = g.MeasureString(C, myFont)
+                Xdeb = Xfin - Dcercle / 2 - w.Width / 2
                 Y = Ymax - w.Height / 2
                 g.DrawString(C, myFont, myBrush, Xdeb, Y)
             End If
@@ -514,6 +515,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 w = g.MeasureString(Msg1, myFont)
                 g.DrawString(Msg1, myFont, myBrush, X, Y)
                 Y = Y + 2 * w.Height
+                myFont.Dispose()
                 myFont = New Font("Times New Roman", 8, FontStyle.Regular)
         End Select
         ' dg is converted to mm, so 0.02 prints "20".
@@ -609,7 +611,10 @@ Partial Module Affichage_Coffrage_Ferraillage
                     '
                     '       Crochets barres longitudinales
                     '-----------------------------------------------------------------------------
-                    If .LitInf.Count < 1 Then Return
+                    If .LitInf.Count < 1 Then
+                        If Support = 3 Then myFont.Dispose()
+                        Return
+                    End If
                     Msg1 = "Façonnage des armatures : "
                     g.DrawString(Msg1, myFont, myBrush, X, Y)
                     Y = Y + w.Height
@@ -635,6 +640,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     g.DrawString(Msg1, myFont, myBrush, X, Y)
             End Select
         End With
+        If Support = 3 Then myFont.Dispose()
 
     End Sub
 
@@ -644,19 +650,18 @@ Partial Module Affichage_Coffrage_Ferraillage
 
     ''' <summary>
     ''' Builds the exposure-class list. The ByRef msg1 is cleared first, so the caller's text is
-    ''' discarded. The separator is set after a family only once msg1 is non-empty, so the first
-    ''' family present gets none and its own classes run together: XC1 with XC2 gives "XC1XC2",
-    ''' while XC2 with XD1 and XD2 gives "XC2 - XD1 - XD2".
+    ''' discarded. Every class is preceded by the separator and the leading one is removed at the
+    ''' end: XC1 with XC2 gives "XC1 - XC2", while XC2 with XD1 and XD2 gives "XC2 - XD1 - XD2".
     ''' </summary>
     Private Sub Affichage_Classe_Exposition(ByRef msg1 As String)
         Dim txt As String
-        txt = String.Empty
+        txt = " - "
         msg1 = String.Empty
         With Semel
-            If .XC1 = True Then msg1 += "XC1"
-            If .XC2 = True Then msg1 += "XC2"
-            If .XC3 = True Then msg1 += "XC3"
-            If .XC4 = True Then msg1 += "XC4"
+            If .XC1 = True Then msg1 += txt & "XC1"
+            If .XC2 = True Then msg1 += txt & "XC2"
+            If .XC3 = True Then msg1 += txt & "XC3"
+            If .XC4 = True Then msg1 += txt & "XC4"
             If msg1 <> String.Empty Then txt = " - "
             '
             If .XD1 = True Then msg1 += txt & "XD1"
@@ -678,6 +683,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             If .XA1 = True Then msg1 += txt & "XA1"
             If .XA2 = True Then msg1 += txt & "XA2"
             If .XA3 = True Then msg1 += txt & "XA3"
+            If msg1.StartsWith(txt) Then msg1 = msg1.Substring(txt.Length)
         End With
 
     End Sub
