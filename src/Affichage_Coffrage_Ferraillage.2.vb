@@ -38,6 +38,9 @@ Partial Module Affichage_Coffrage_Ferraillage
       ' and fonts from the declarations and leaves Cl_presc at 0.
       Select Case Support
         Case 1, 2
+          myPen.Dispose()
+          myPen1.Dispose()
+          myFont1.Dispose()
           'semelle bâtiment
           myPen = New Pen(Color.Black, 1)
           myPen1 = New Pen(Color.Black, 2)
@@ -46,6 +49,9 @@ Partial Module Affichage_Coffrage_Ferraillage
           j = 30
           k = 4
         Case 3
+          myPen.Dispose()
+          myPen1.Dispose()
+          myFont1.Dispose()
           'semelle Pylone
           myPen = New Pen(Color.Black, 0.2)
           myPen1 = New Pen(Color.Black, 1)
@@ -132,7 +138,7 @@ Partial Module Affichage_Coffrage_Ferraillage
       x = OriX + red * (General.Semel.bx - .enrLat)
       y = OriY - red * (.enrLat + Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
       w = x
-      h = y - red * (General.Semel.h + Dm_At(Indice_Acier(.LitInf(0).ØHA)))
+      h = y - red * (General.Semel.h - 2 * .enrLat + Dm_At(Indice_Acier(.LitInf(0).ØHA)))
       g.DrawLine(myPen, x, y, w, h)
 
       'cadres 21,22 (haut)
@@ -191,7 +197,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         'lat
         y = y + red * Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2
         w = x
-        h = y + .LitSup(0).L11acier
+        h = y + red * .LitSup(0).L11acier
         g.DrawLine(myPen, x, y, w, h)
 
         'd'ancrage
@@ -207,7 +213,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         'lat
         y = y + red * Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2
         w = x
-        h = y + .LitSup(0).L11acier
+        h = y + red * .LitSup(0).L11acier
         g.DrawLine(myPen, x, y, w, h)
 
       Else
@@ -297,6 +303,11 @@ Partial Module Affichage_Coffrage_Ferraillage
 
     End With
 
+    myFont.Dispose()
+    myFont1.Dispose()
+    myBrush.Dispose()
+    myPen.Dispose()
+    myPen1.Dispose()
 
   End Sub
 
@@ -330,6 +341,9 @@ Partial Module Affichage_Coffrage_Ferraillage
       ' 3 it stays 0, so the circles have no size and Decal is 0.
       Select Case Support
         Case 1, 2
+          myPen.Dispose()
+          myPen1.Dispose()
+          myFont1.Dispose()
           'semelle bâtiment
           myPen = New Pen(Color.Black, 1)
           myPen1 = New Pen(Color.Black, 2)
@@ -337,6 +351,9 @@ Partial Module Affichage_Coffrage_Ferraillage
           Cl_presc = 5
           Decal = 30
         Case 3
+          myPen.Dispose()
+          myPen1.Dispose()
+          myFont1.Dispose()
           'semelle Pylone
           myPen = New Pen(Color.Black, 0.2)
           myPen1 = New Pen(Color.Black, 1)
@@ -530,6 +547,12 @@ Partial Module Affichage_Coffrage_Ferraillage
       g.DrawEllipse(myPen, xT, yT, Diam, Diam)
 
     End With
+
+    myFont.Dispose()
+    myFont1.Dispose()
+    myBrush.Dispose()
+    myPen.Dispose()
+    myPen1.Dispose()
 
   End Sub
 
