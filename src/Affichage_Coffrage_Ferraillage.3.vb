@@ -40,12 +40,18 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' keeps the default pens with Nmax and Ht at zero, so the bar circles have zero size.
             Select Case Support
                 Case 1, 2
+                    drawPen2.Dispose()
+                    dashPen2.Dispose()
+                    drawFont20b.Dispose()
                     drawPen2 = New Pen(Drawing.Color.Black, 1)
                     dashPen2 = New Pen(Drawing.Color.Black, 2)
                     drawFont20b = New Font("Times New Roman", 16, FontStyle.Bold)
                     Nmax = 5
                     Ht = 30
                 Case 3
+                    drawPen2.Dispose()
+                    dashPen2.Dispose()
+                    drawFont20b.Dispose()
                     drawPen2 = New Pen(Drawing.Color.Black, 0.2)
                     dashPen2 = New Pen(Drawing.Color.Black, 1)
                     drawFont20b = New Font("Times New Roman", 12, FontStyle.Bold)
@@ -130,7 +136,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             X = OriX + red * (.enrLat + Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
             ' Bottom stirrup leg on the bar axis, at enrInf + Dm/2 above the base.
             Y = OriY - red * (.enrInf + Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
-            X2 = OriX + red * (General.Semel.by - .enrLat - Dm_At(Indice_Acier(.LitInf(0).ØHA)))
+            X2 = OriX + red * (General.Semel.by - .enrLat - Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
             Y2 = Y
             g.DrawLine(drawPen2, X, Y, X2, Y2)
 
@@ -165,7 +171,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             Y2 = OriY - red * General.Semel.h / 2
             g.DrawLine(drawPen2, X, Y1, X, Y2)
 
-            X = OriX + red * (.enrLat + Dm_At(Indice_Acier(.LitInf(0).ØHA)))
+            X = OriX + red * (.enrLat + Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
             Y = OriY - red * (General.Semel.h - .enrSup - Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
             X2 = OriX + red * (General.Semel.by - .enrLat - Dm_At(Indice_Acier(.LitInf(0).ØHA)) / 2)
             Y2 = Y
@@ -235,6 +241,12 @@ Partial Module Affichage_Coffrage_Ferraillage
 
             '----------------------------------------------------
         End With
+
+        FontNum6.Dispose()
+        drawFont20b.Dispose()
+        drawBrush2.Dispose()
+        drawPen2.Dispose()
+        dashPen2.Dispose()
 
     End Sub
 
