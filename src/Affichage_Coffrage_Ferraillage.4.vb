@@ -30,6 +30,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' 0.
             Select Case Support
                 Case 1, 2
+                    pn.Dispose() : pnS.Dispose() : fntText.Dispose()
                     pn = New Pen(Color.Black, 1)
                     pnS = New Pen(Color.Black, 2)
                     fntText = New Font("Times New Roman", 16, FontStyle.Bold)
@@ -37,6 +38,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     dimEspace = 30
 
                 Case 3
+                    pn.Dispose() : pnS.Dispose() : fntText.Dispose()
                     pn = New Pen(Color.Black, 0.2)
                     pnS = New Pen(Color.Black, 1)
                     fntText = New Font("Times New Roman", 12, FontStyle.Bold)
@@ -139,7 +141,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     ' leg starts one box width further right.
                     oriX_ = oriX_ + width
                     oriY_ = CSng(OriY - red * (.enrInf + .LitInf_Y(0).ØHA + Dm_At(Indice_Acier(.LitInf_Y(0).ØHA)) / 2) - dimBarre)
-                    height = CSng(OriY - red * (General.Semel.h / 2 - .enrInf))
+                    height = CSng(OriY - red * (General.Semel.h / 2))
                     g.DrawLine(pn, oriX_, oriY_, oriX_, height)
 
                     'Lit supérieur
@@ -191,7 +193,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     height = CSng(OriY + dimBarre) + tstSize.Height
                     g.DrawLine(pn, oriX_, oriY_, oriX_, height)
 
-                    width = CSng(OriX + red * General.Semel.bx + dimEspace)
+                    width = CSng(OriX + red * General.Semel.by + dimEspace)
                     g.DrawLine(pn, oriX_, height, width, height)
 
                     cy = CSng(width + cx / 2 - tstSize.Width / 2)
@@ -382,6 +384,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             g.DrawString(sText, fnt, sdbTexte, cy + tstSize.Width / 4, txtY)
             g.DrawEllipse(pn, cy, txtY, cx, cx)
         End With
+        fnt.Dispose() : fntText.Dispose() : sdbTexte.Dispose() : pn.Dispose() : pnS.Dispose()
     End Sub
 
     ''' <summary>
@@ -409,6 +412,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         ' half-length of its end ticks. Support 3 uses smaller values to match the thinner pens.
         Select Case Support
             Case 1, 2
+                Pn.Dispose() : pnS.Dispose() : fontText.Dispose()
                 Pn = New Pen(Color.Black, 1)
                 pnS = New Pen(Color.Black, 2)
                 fontText = New Font("Times New Roman", 16, FontStyle.Bold)
@@ -416,6 +420,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Decal_McmV = 15
 
             Case 3
+                Pn.Dispose() : pnS.Dispose() : fontText.Dispose()
                 Pn = New Pen(Color.Black, 0.2)
                 pnS = New Pen(Color.Black, 1)
                 fontText = New Font("Times New Roman", 12, FontStyle.Bold)
@@ -511,6 +516,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             End Select
 
         End With
+        SDBEton.Dispose() : font.Dispose() : fontText.Dispose() : SDBTexte.Dispose() : Pn.Dispose() : pnS.Dispose()
     End Sub
 
 End Module
