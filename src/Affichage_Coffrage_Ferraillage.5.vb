@@ -28,12 +28,16 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' smaller marks. Any other Support value leaves Ltheta and stheta at 0 and both pens
             ' at width 1.
             Case 1, 2
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 1)
                 penTrait = New Pen(Color.Black, 2)
                 Ltheta = 8
                 Ltrait = 10
                 stheta = 40
             Case 3
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 0.2)
                 penTrait = New Pen(Color.Black, 1)
                 Ltheta = 1
@@ -110,7 +114,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                         'Dessin des barres à gauche de l'épingle
                         g.DrawEllipse(penFer, x1, y2 - 2 * Ltheta, Ltheta, Ltheta)
                         'Dessin des barres à droite de l'épingle
-                        g.DrawEllipse(penFer, x1 - Ltheta * 2, y2 - (2 * Ltheta), Ltheta, Ltheta)
+                        g.DrawEllipse(penFer, x2 - Ltheta, y2 - (2 * Ltheta), Ltheta, Ltheta)
                         ' Model 21 adds the pin body and its two hooks, while model 20 shows only
                         ' the bar sections.
                         If (General.Semel.Modele_Ferraillage_1pieu = 21) Then
@@ -276,6 +280,10 @@ Partial Module Affichage_Coffrage_Ferraillage
                     End If
                 End With
         End Select   '
+        Font.Dispose()
+        Brush.Dispose()
+        penFer.Dispose()
+        penTrait.Dispose()
     End Sub
 
 
