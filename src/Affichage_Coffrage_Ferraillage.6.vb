@@ -323,7 +323,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     '
                                     ' on ecrit la longueur de la barre
                                     '
-                                    texte = ((.by - 2 * .enrLat - 2 * .CadreHA.ØHA) * 100 - 2 * .LitInf(0).ØHA).ToString("#0")
+                                    texte = ((.by - 2 * .enrLat - 2 * .CadreHA.ØHA - 2 * .LitInf(0).ØHA) * 100).ToString("#0")
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xfin - nBAR_X * D_crochet / 2 - LargeurSize.Width / 2, ahaut - LargeurSize.Height)
                                     '
@@ -572,6 +572,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         ' on trace l'horizontale
         '
         g.DrawLine(mypen, oriX, ybas, oriX + L_col1 + L_col2 + L_col3 + L_col4, ybas)
+        If Support >= 1 AndAlso Support <= 3 Then myFont.Dispose()
     End Sub
 #End Region
 
