@@ -453,6 +453,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         g.DrawLine(mypen, oriX, y1, oriX + L_col1 + L_col2 + L_col3 + L_col4, y1)
 
 
+        MyFont1.Dispose()
     End Sub
 
     ''' <summary>
@@ -577,8 +578,8 @@ Partial Module Affichage_Coffrage_Ferraillage
                 rayon = 10
             Case 3
                 PtLeft = OriX + 9
-                PtTop = OriY - 1
-                rayon = 1
+                PtTop = OriY - 2
+                rayon = 2
         End Select
         g.DrawArc(mypen, PtLeft, PtTop, rayon, rayon, startangle, sweepangle)
 
@@ -693,11 +694,15 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' Support 1 and 2 share the screen-size pen and title. Support 3 uses a 0.1 pen and a
             ' 16 pt title near the top edge.
             Case 1, 2
+                mypen.Dispose()
                 mypen = New Pen(Color.Black, 1)
+                myFont.Dispose()
                 myFont = New Font("Times New Roman", 24, FontStyle.Bold)
                 YT = 25
             Case 3
+                mypen.Dispose()
                 mypen = New Pen(Color.Black, 0.1)
+                myFont.Dispose()
                 myFont = New Font("Times New Roman", 16, FontStyle.Bold)
                 YT = 5
         End Select
@@ -733,6 +738,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     ' The footing, red * .h tall, is centred on Hauteur / 2, so this value is its
                     ' lower edge (y grows downward).
                     hauteurDessin = Hauteur / 2 + red * .h / 2
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 12, FontStyle.Regular)
                     Msg = "COUPE TRANSVERSALE"
                     TailleText = g.MeasureString(Msg, myFont)
@@ -744,10 +750,12 @@ Partial Module Affichage_Coffrage_Ferraillage
                     g.DrawString(Msg, myFont, myBrush, XT, YT)
 
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 9, FontStyle.Regular)
                     'Tracer la coupe transversale
                     Coupe_Transversale(g, Support, mypen, myBrush, myFont, largeurDessin, hauteurDessin, red)
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 12, FontStyle.Regular)
                     Msg = "COUPE LONGITUDINALE"
                     TailleText = g.MeasureString(Msg, myFont)
@@ -757,6 +765,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     'Décaler le point pour se placer sur la droite
                     largeurDessin = centreX + centreX / 2 - red * 0.5 * .bx
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 9, FontStyle.Regular)
                     'Tracer l'élévation de la semelle et l'armature
                     Dessin_Semelle_Elevation(g, Support, mypen, myBrush, myFont, largeurDessin, hauteurDessin, red)
@@ -772,6 +781,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Dim centreX As Single
                 With General.Semel
                     centreX = largeurDessin / 2
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 12, FontStyle.Regular)
                     largeurDessin = centreX / 2 - red * 0.5 * .bx
 
@@ -790,10 +800,12 @@ Partial Module Affichage_Coffrage_Ferraillage
                     YT = CInt(Hauteur / 2 - red * (.h / 2 + Poto.amorce + 0.2))
                     g.DrawString(Msg, myFont, myBrush, XT, YT)
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 9, FontStyle.Regular)
                     'Tracer la coupe transversale
                     Coupe_Transversale(g, Support, mypen, myBrush, myFont, largeurDessin, hauteurDessin, red)
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 12, FontStyle.Regular)
                     Msg = "COUPE LONGITUDINALE"
                     TailleText = g.MeasureString(Msg, myFont)
@@ -803,6 +815,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     'Décaler le point pour se placer sur la droite
                     largeurDessin = centreX + centreX / 2 - red * 0.5 * .bx
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 9, FontStyle.Regular)
                     'Tracer l'élévation de la semelle et l'armature
                     Dessin_Semelle_Elevation(g, Support, mypen, myBrush, myFont, largeurDessin, hauteurDessin, red)
@@ -823,6 +836,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 largeurDessin = 20
                 hauteurDessin = 170
                 With General.Semel
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 12, FontStyle.Regular)
                     Msg = "COUPE TRANSVERSALE"
                     TailleText = g.MeasureString(Msg, myFont)
@@ -830,10 +844,12 @@ Partial Module Affichage_Coffrage_Ferraillage
                     YT = 65
                     g.DrawString(Msg, myFont, myBrush, XT, YT)
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 9, FontStyle.Regular)
                     'Tracer la coupe transversale
                     Coupe_Transversale(g, Support, mypen, myBrush, myFont, largeurDessin, hauteurDessin, red)
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 12, FontStyle.Regular)
                     Msg = "COUPE LONGITUDINALE"
                     TailleText = g.MeasureString(Msg, myFont)
@@ -844,6 +860,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     YT = 65
                     g.DrawString(Msg, myFont, myBrush, XT, YT)
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 9, FontStyle.Regular)
                     'Tracer l'élévation de la semelle et l'armature
                     Dessin_Semelle_Elevation(g, Support, mypen, myBrush, myFont, largeurDessin, hauteurDessin, red)
@@ -863,6 +880,9 @@ Partial Module Affichage_Coffrage_Ferraillage
 
         ' The schedule is drawn last, after both views.
         Nomenclature_Semelle(g, Support, largeur, Hauteur)
+        mypen.Dispose()
+        myFont.Dispose()
+        myBrush.Dispose()
 
 
     End Sub
