@@ -22,11 +22,13 @@ Partial Module Affichage_Coffrage_Ferraillage
         ' end ticks collapse to the outline.
         Select Case Support
             Case 1, 2
+                pen.Dispose()
                 pen = New Pen(Color.Black, 2)
                 modulo = 15
                 dec = 30
                 ep = 4
             Case 3
+                pen.Dispose()
                 pen = New Pen(Color.Black, 0.2)
                 modulo = 2
                 dec = 4
@@ -45,7 +47,7 @@ Partial Module Affichage_Coffrage_Ferraillage
 
             '   amorce
             Select Case .type
-                Case 2 : y1 = oriY + red * (Pieu.amorce + 0.2)
+                Case 1, 2, 4 : y1 = oriY + red * (Pieu.amorce + 0.2)
                 Case 3 : y1 = oriY + red * (Barrette.amorce + 0.2)
             End Select
             g.DrawLine(mypen, oriX, y1, x4, y1)
@@ -75,7 +77,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     x1 = oriX + red * (.bx - Barrette.Bar_x - Barrette.Bar_L) / 2
                     x7 = x1 + red * Barrette.Bar_x
                     x2 = x1 + red * Barrette.Bar_L
-                    x3 = x7 + red * Barrette.Bar_x
+                    x3 = x2 + red * Barrette.Bar_x
                     y1 = oriY + red * Barrette.amorce
             End Select
 
@@ -153,5 +155,6 @@ Partial Module Affichage_Coffrage_Ferraillage
             g.DrawString(Text, myFont, myBrush, x1 - charWid.Width, (oriY + y4) / 2 + charWid.Height / 2)
 
         End With
+        pen.Dispose()
     End Sub
 End Module
