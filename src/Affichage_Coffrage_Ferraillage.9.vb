@@ -21,13 +21,13 @@ Partial Module Affichage_Coffrage_Ferraillage
 
         Select Case Support
             Case 1, 2
-                mypen2 = New Pen(Color.Black, 2)
+                mypen2.Width = 2
                 nB_Espace = 15
                 espF1 = 30
                 espF2 = 4
 
             Case 3
-                mypen2 = New Pen(Color.Black, 0.2)
+                mypen2.Width = 0.2F
                 nB_Espace = 2
                 espF1 = 4
                 espF2 = 1
@@ -72,7 +72,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     xt = oriX + red * (.by - Pieu.Øpieu - Pieu.pieuLy) / 2
                     x = xt + red * Pieu.Øpieu
                     xcx = xt + red * Pieu.pieuLy
-                    x2 = xcx + red * Pieu.pieuLy
+                    x2 = xcx + red * Pieu.Øpieu
                     dy = oriY + red * Pieu.amorce
             End Select
             g.DrawLine(mypen2, xt, oriY, xt, dy)
@@ -90,10 +90,11 @@ Partial Module Affichage_Coffrage_Ferraillage
             End If
             'draw flèche
             mypen.DashStyle = Drawing2D.DashStyle.Solid
-            y1 = oriY + red * Pieu.amorce * 0.9
             If .type = 3 Then
+                y1 = oriY + red * Barrette.amorce * 0.9
                 libellé = "Barrette : " & (Barrette.Bar_x * 100).ToString("#0") & " x " & (Barrette.Bar_y * 100).ToString("#0")
             Else
+                y1 = oriY + red * Pieu.amorce * 0.9
                 libellé = "Ø pieu: " & (Pieu.Øpieu * 100).ToString("#0")
             End If
             r2 = g.MeasureString(libellé, myFont)
@@ -426,11 +427,11 @@ Partial Module Affichage_Coffrage_Ferraillage
                         g.DrawLine(mypen, x1, dy, x1 + 2 * nB_Espace, dy)
                         g.DrawLine(mypen, xcx, dy, xcx - 2 * nB_Espace, dy)
                         g.DrawLine(mypen, x1, y1, xcx, y1)
-                        y1 = CSng(y1 - red * .CadreHA_H.st(Myint))
+                        If Myint < .CadreHA_H.st.Count Then y1 = CSng(y1 - red * .CadreHA_H.st(Myint))
                     Next
                     ' This takes back the last step so y1 is again the last bar drawn, which the
                     ' leader below starts from.
-                    y1 = CSng(y1 + red * .CadreHA_H.st(Myint))
+                    If Myint < .CadreHA_H.st.Count Then y1 = CSng(y1 + red * .CadreHA_H.st(Myint))
                 Else
                     y1 = CSng(oriY - red * .CadreHA_H.st(0))
                     For i = 1 To .SecondaireTransHA.nepingleY
@@ -481,6 +482,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             dim1 = g.MeasureString(libellé, myFont)
             Select Case Support
                 Case 1
+                    mypen.Dispose()
                     mypen = New Pen(Color.Blue, 1)
                     x1 = CSng(oriX - 10)
                     dy = CSng(oriY)
@@ -505,6 +507,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     x1 = CSng(x1 - dim1.Width - 2)
                     dy = CSng(oriY - red * .h / 2 - dim1.Height / 2)
                 Case 3
+                    mypen.Dispose()
                     mypen = New Pen(Color.Blue, 0.1)
                     x1 = CSng(oriX - 10)
                     dy = CSng(oriY)
@@ -554,6 +557,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Case 1, 2
 
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 7, FontStyle.Regular)
                     x1 = CSng(oriX)
                     dy = CSng(oriY + 8)
@@ -576,7 +580,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     ' The loop draws nbar - 2 inner ticks, with the spacing label left of each.
                     ' The last gap gets its label to the right of the final tick.
                     myAiguillage = .LitInf(0).nbar - 2
-                    x1 = CSng(oriX + (.enrLat + .LitInf(0).ØHA / 2) * red)
+                    x1 = CSng(oriX + (.enrLat + .CadreHA.ØHA + .LitInf(0).ØHA / 2) * red)
                     espace = CSng((.by - 2 * .enrLat - 2 * .CadreHA.ØHA - .LitInf(0).ØHA) / (myAiguillage + 1))
                     libellé = Format((.by - 2 * .enrLat - 2 * .CadreHA.ØHA - .LitInf(0).ØHA) / (myAiguillage + 1) * 100, "##.0")
                     dim1 = g.MeasureString(libellé, myFont)
@@ -590,6 +594,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Case 3
 
 
+                    myFont.Dispose()
                     myFont = New Font("Times New Roman", 6, FontStyle.Regular)
                     x1 = CSng(oriX)
                     dy = CSng(oriY + 2)
@@ -610,7 +615,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     g.DrawLine(mypen, x1, dy + 2, x1, dy - 2)            'second trait vertical à droite
                     g.DrawLine(mypen, x1, dy, oriX, dy)                  'première trait horizontale base
                     myAiguillage = .LitInf(0).nbar - 2
-                    x1 = CSng(oriX + (.enrLat + .LitInf(0).ØHA / 2) * red)
+                    x1 = CSng(oriX + (.enrLat + .CadreHA.ØHA + .LitInf(0).ØHA / 2) * red)
                     espace = CSng((.by - 2 * .enrLat - 2 * .CadreHA.ØHA - .LitInf(0).ØHA) / (myAiguillage + 1))
                     libellé = Format((.by - 2 * .enrLat - 2 * .CadreHA.ØHA - .LitInf(0).ØHA) / (myAiguillage + 1) * 100, "##.0")
                     dim1 = g.MeasureString(libellé, myFont)
@@ -627,6 +632,7 @@ Partial Module Affichage_Coffrage_Ferraillage
 
             'message pour les cadres, les épingles...
             'font for message
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 8, FontStyle.Regular)
             ' The stirrup mark comes right after the layers and the construction bars, and the
             ' ties take the next number when Cadre_Modele is 1.
@@ -677,6 +683,10 @@ Partial Module Affichage_Coffrage_Ferraillage
                 End Select
 
             End If
+            myFont.Dispose()
+            myBrush.Dispose()
+            If Support >= 1 AndAlso Support <= 3 Then mypen.Dispose()
+            mypen2.Dispose()
         End With
     End Sub
 

@@ -1,12 +1,15 @@
 ' Le dessin de coffrage et ferraillage d'une semelle calculée, tracé sur une image comme à l'écran.
 Public Class Dessin
     ' 1 pieu, méthode 2, modèle 3 (deux demi-paniers): le moteur ne dimensionne pas LitInf, LitInf_Y
-    ' ni LitSup, que lisait Armatures_Coupe_1Pieu_2demiPanier. 2 pieux, méthode 1: le cas courant.
+    ' ni LitSup, que lisait Armatures_Coupe_1Pieu_2demiPanier. 2 pieux, méthode 1: le cas courant;
+    ' sous G 2000 kN, 6 cadres horizontaux portent 3 rangs d'épingles, un rang sur deux.
     <Theory>
-    <InlineData(1, 2)>
-    <InlineData(2, 1)>
-    Public Sub Le_dessin_d_une_semelle_calculee_se_trace_sur_une_image(ByVal nbPieux As Integer, ByVal methode As Integer)
+    <InlineData(1, 2, 1000)>
+    <InlineData(2, 1, 1000)>
+    <InlineData(2, 1, 2000)>
+    Public Sub Le_dessin_d_une_semelle_calculee_se_trace_sur_une_image(ByVal nbPieux As Integer, ByVal methode As Integer, ByVal G_N As Double)
         Modele.Poser(nbPieux, methode)
+        Semel.Chge(0).N = G_N / 1000 : Semel.Chge(1).N = G_N / 2000
         Semel.Modele_Arma_1pieu = 3 'lu pour 1 pieu seulement
         Modele.Note()
         Using bmp As New Drawing.Bitmap(1250, 890), g = Drawing.Graphics.FromImage(bmp)
