@@ -57,7 +57,7 @@ Partial Module Affichage_Coffrage_Ferraillage
 
                 Dessin_semelle_1_pieu(g, Support, largeur, Hauteur, red)
 
-            Case 2
+            Case 2, 3
                 Select Case Support
                     Case 1
 
@@ -77,9 +77,6 @@ Partial Module Affichage_Coffrage_Ferraillage
 
                 End Select
 
-                Dessin_semelle_2_pieux(g, Support, largeur, Hauteur, red)
-
-            Case 3
                 Dessin_semelle_2_pieux(g, Support, largeur, Hauteur, red)
 
             Case 4
@@ -219,7 +216,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                             Case 2
 
                             Case 3
-
+                                Armatures_Coupe_1Pieu_2demiPanier(g, Support, 2, OriX, OriY, red)
 
                             Case 4
 
@@ -257,7 +254,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     Case 3
 
 
-                        Armatures_Coupe_1Pieu_CadresPanier_Y(g, Support, 1, OriX, OriY, red)
+                        Armatures_Coupe_1Pieu_CadresPanier_X(g, Support, 1, OriX, OriY, red)
 
                 End Select
 
@@ -328,6 +325,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         With General.Semel
             Select Case Support
                 Case 1, 2
+                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
                     Trembadence = New Pen(Color.Black, 1)
                     tmcurse = New Pen(Color.Black, 2)
                     Police2 = New Font("Times New Roman", 16, FontStyle.Bold)
@@ -335,6 +333,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     Espace2 = 30
                     Espace3 = 4
                 Case 3
+                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
                     Trembadence = New Pen(Color.Black, 0.2)
                     tmcurse = New Pen(Color.Black, 1)
                     Police2 = New Font("Times New Roman", 12, FontStyle.Bold)
@@ -387,14 +386,14 @@ Partial Module Affichage_Coffrage_Ferraillage
                             pieuX = OriX + red * (.bx - General.Pieu.Øpieu - General.Pieu.pieuLx) / 2
                             pieuX2 = pieuX + red * General.Pieu.Øpieu
                             pieuY = pieuX + red * General.Pieu.pieuLx
-                            pieuLy = pieuY + red * General.Pieu.pieuLx
+                            pieuLy = pieuY + red * General.Pieu.Øpieu
                             Y2 = OriY + red * General.Pieu.amorce
 
                         Case 3
                             pieuX = OriX + red * (.bx - General.Barrette.Bar_x - General.Barrette.Bar_L) / 2
                             pieuX2 = pieuX + red * General.Barrette.Bar_x
                             pieuY = pieuX + red * General.Barrette.Bar_L
-                            pieuLy = pieuX2 + red * General.Barrette.Bar_x
+                            pieuLy = pieuY + red * General.Barrette.Bar_x
                             Y2 = OriY + red * General.Barrette.amorce
 
                     End Select
@@ -414,7 +413,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                             pieuX2 = pieuX + red * General.Pieu.Øpieu
 
                             pieuY = pieuX + red * General.Pieu.pieuLy
-                            pieuLy = pieuY + red * General.Pieu.pieuLy
+                            pieuLy = pieuY + red * General.Pieu.Øpieu
 
                             Y2 = OriY + red * General.Pieu.amorce
 
@@ -431,14 +430,15 @@ Partial Module Affichage_Coffrage_Ferraillage
                 g.DrawLine(tmcurse, pieuY, OriY, pieuY, Y2)
                 g.DrawLine(tmcurse, pieuLy, OriY, pieuLy, Y2)
                 Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
-                g.DrawLine(tmcurse, pieuY - Espace, Y2, pieuLy + Espace, Y2)
+                g.DrawLine(Trembadence, pieuY - Espace, Y2, pieuLy + Espace, Y2)
             End If
             Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
 
-            Y = OriY + red * 3 * General.Pieu.amorce / 4
             If .type = 3 Then
+                Y = OriY + red * 3 * General.Barrette.amorce / 4
                 texte = "Barrette : " & (General.Barrette.Bar_x * 100).ToString("#0") & " x " & (General.Barrette.Bar_y * 100).ToString("#0")
             Else
+                Y = OriY + red * 3 * General.Pieu.amorce / 4
                 texte = "Ø pieu: " & (General.Pieu.Øpieu * 100).ToString("#0")
             End If
             sizef = g.MeasureString(texte, Police1)
@@ -508,6 +508,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             g.DrawString(texte, Police1, Brosse, OriX - Espace2 - sizef.Width, (OriY + Y) / 2 + sizef.Height / 2)
 
         End With
+        Police1.Dispose() : Police2.Dispose() : Brosse.Dispose() : Trembadence.Dispose() : tmcurse.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the bars of a one-pile cap in one section: horizontal bars from CadreHA, and for
