@@ -165,7 +165,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         msg += "armature en partie basse de la semelle"
                 End Select
                 msg = msg + "Module calcul ancrage courbe - " + msg & ": La longueur d'appui n'est pas suffisante pour réaliser le crochet !!!" + Environment.NewLine +
-                    "Il manque " & Abs(l3 * 100 + 1).ToString("#.0") & " cm. Modifiez la longeur d'appui"
+                    "Il manque " & Abs(l3 * 100 - 1).ToString("#.0") & " cm. Modifiez la longeur d'appui"
                 Aff.msg_Avertiss.Add(msg)
             End If
 
@@ -254,7 +254,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                                             msg += "armature en partie basse de la semelle"
                                     End Select
                                     msg = msg + "Module calcul ancrage courbe - " + msg & ": La longueur d'appui n'est pas suffisante pour réaliser le crochet !!!" + Environment.NewLine +
-                                        "Il manque " & Abs(l3 * 100 + 1).ToString("#.0") & " cm. Modifiez la longeur d'appui"
+                                        "Il manque " & Abs(l3 * 100 - 1).ToString("#.0") & " cm. Modifiez la longeur d'appui"
                                     Aff.msg_Avertiss.Add(msg)
                                     ' Unlike the first check, l3 is forced to 1 cm here after the
                                     ' warning, then truncated down to the cm.
@@ -569,8 +569,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     End If
                 Else
                     .CadreHA.ØHA = .CadreHA_ØProj
-                    Espacement = AtSt / (nbarx * PI * .CadreHA.ØHA ^ 2 / 4)
+                    Espacement = (nbarx * PI * .CadreHA.ØHA ^ 2 / 4) / AtSt
                     Espacement = Truncate(Espacement * 100) / 100
+                    It = nbarx * PI * .CadreHA.ØHA ^ 2 / 4 / Espacement
                 End If
 
                 'Définir la répartition des aciers transversaux
@@ -636,7 +637,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     End If
                 Else
                     rtf.WriteString("La valeur de répartition est de " &
-                           (st * 10000).ToString("#0.00") & " cm²/ml pour le diamètre imposé.")
+                           (It * 10000).ToString("#0.00") & " cm²/ml pour le diamètre imposé.")
                     rtf.NewLine()
                 End If
             End If
@@ -763,8 +764,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 End If
             Else
                 .CadreHA.ØHA = .CadreHA_ØProj
-                Espacement = AtSt / (nbarx * PI * .CadreHA.ØHA ^ 2 / 4)
+                Espacement = (nbarx * PI * .CadreHA.ØHA ^ 2 / 4) / AtSt
                 Espacement = Truncate(Espacement * 100) / 100
+                It = nbarx * PI * .CadreHA.ØHA ^ 2 / 4 / Espacement
                 If .Cadre_Modele < 3 Then
                     .CadreHA.nepingleY = .LitInf(0).nbar - 2
                 End If
@@ -822,7 +824,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 End If
             Else
                 rtf.WriteString("La valeur de répartition est de " &
-                       (st * 10000).ToString("#0.00") & " cm²/ml pour le diamètre imposé.")
+                       (It * 10000).ToString("#0.00") & " cm²/ml pour le diamètre imposé.")
                 rtf.NewLine()
             End If
         End With
