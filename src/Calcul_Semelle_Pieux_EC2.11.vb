@@ -171,10 +171,10 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         rtf.NewLine()
                         Rigidite = 3 : λrigid = 1
                      Else
-                        ' Clamping η to 2.9 once it reaches 2.98 keeps λrigid at 0.95 or below, so
+                        ' Clamping η at 2.9 keeps λrigid at 0.95 or below, so
                         ' a beam cap shorter than 3h never gets λrigid = 1 from this branch. For
                         ' example, η = 3.2 is reported as 2.90 and gives λrigid = 0.95.
-                        If η >= 2.98 Then η = 2.9
+                        If η >= 2.9 Then η = 2.9
                         rtf.WriteString(" le rapport L/z est égal à " & (η).ToString("#0.00") & ", soit > 1 et le rapport (portée entre pieux/hauteur semelle) = " & (General.Pieu.pieuLx / .h).ToString("#0.00") & "< 3. La semelle est considérée comme Semi-Rigide.")
                         rtf.NewLine()
                         rtf.WriteString("   ● Dimensionnement suivant pondération par méthode BT et méthode flexionnelle.")

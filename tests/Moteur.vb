@@ -115,6 +115,15 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_semelle_poutre_semi_rigide_plafonne_L_sur_z_a_2_90()
+        ' Semelle poutre, lt = 1,85 < 3h: z = 0,9·(0,80 − 0,065 − 0,035) = 0,63, L/z = 2,94 ramené à
+        ' 2,90, soit λ = (2,90 − 1)/2 = 0,95.
+        Modele.Poser(2, 1)
+        Semel.SemelPoutre = True : Semel.h = 0.8 : Pieu.pieuLx = 1.85
+        Assert.Contains("le rapport L/z est égal à 2,90", Note())
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_metre_compte_les_epingles_des_cadres_verticaux()
         ' HA10 (colonnes HA6 vide, HA8, HA10): 10 cadres × 4,04 + 10 × 3 épingles × 1,12 + 4 cadres
         ' à plat × 6,56 + 24 épingles transversales × 1,148 = 127,80 m (94,20 m sans les 30 épingles).
