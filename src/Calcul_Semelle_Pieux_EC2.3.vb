@@ -560,10 +560,10 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     ElseIf ααrad * 180 / Math.PI >= 55 Then
 
                         ' This is the footing height at which θ would reach 55°: (lt/2 - px/4)·tan
-                        ' 55° + enrInf + 0.01. For example lt = 2.00 m, px = 0.40 m and enrInf =
-                        ' 0.05 m give 0.90·1.428 + 0.06 ≈ 1.345 m. It reads Poto.px directly,
-                        ' whatever the value of CoffragePoteau.
-                        Dim zz_HT_limit As Double = (General.Pieu.pieuLx / 2 - General.Poto.px / 4) * Math.Tan(55 * Math.PI / 180) + .enrInf + 0.01
+                        ' 55° / 0.9 + enrInf + 0.035. For example lt = 2.00 m, px = 0.40 m and enrInf =
+                        ' 0.05 m give 0.90·1.428 / 0.9 + 0.085 ≈ 1.513 m. It uses the same px as
+                        ' the angle above, so px counts only when CoffragePoteau is 1 or 2.
+                        Dim zz_HT_limit As Double = (General.Pieu.pieuLx / 2 - px_pot / 4) * Math.Tan(55 * Math.PI / 180) / 0.9 + .enrInf + 0.035
 
                         rtf.WriteString(" θ > 55° - hauteur limite haute de la semelle pour un angle θ ne dépassant pas 55°: " & (zz_HT_limit * 100).ToString("#0.00") & " cm - Voir si votre semelle n'est pas surdimensionnée en hauteur.")
                         rtf.NewLine()
