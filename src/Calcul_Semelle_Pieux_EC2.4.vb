@@ -64,9 +64,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 .WriteString(" - θ = " & angle.ToString("#0.00") & "°.")
                 rtf.NewLine()
             ElseIf angle >= 55 Then
-                ' The highest height is lever × tan 55° + enrInf + 0.01. With a lever of 0.80 and
-                ' enrInf = 0.05, that is 0.80 × 1.428 + 0.06 ≈ 1.2025 m, printed as 120.25 cm.
-                Dim hmax As Double = (General.Pieu.pieuLx / 2 - General.Poto.px / 4) * Math.Tan(55 * Math.PI / 180) + General.Semel.enrInf + 0.01
+                ' The highest height is lever × tan 55° + enrInf + 0.035. With a lever of 0.80 and
+                ' enrInf = 0.05, that is 0.80 × 1.428 + 0.085 ≈ 1.2275 m, printed as 122.75 cm.
+                Dim hmax As Double = (General.Pieu.pieuLx / 2 - px / 4) * Math.Tan(55 * Math.PI / 180) + General.Semel.enrInf + 0.035
                 rtf.Bold = True
                 .WriteString("Non Satisfaisant")
                 rtf.Bold = False
@@ -74,9 +74,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 rtf.NewLine()
             Else
                 ' Since tan 45° = 1, the lowest height is the lever itself plus bottom cover plus
-                ' 0.01 m. With a lever of 0.80 and enrInf = 0.05, that is 0.86 m, printed as 86.00
+                ' 0.035 m. With a lever of 0.80 and enrInf = 0.05, that is 0.885 m, printed as 88.50
                 ' cm.
-                Dim hmin As Double = (General.Pieu.pieuLx / 2 - General.Poto.px / 4 + General.Semel.enrInf + 0.01)
+                Dim hmin As Double = (General.Pieu.pieuLx / 2 - px / 4 + General.Semel.enrInf + 0.035)
                 rtf.Bold = True
                 .WriteString("Non Satisfaisant ")
                 rtf.Bold = False

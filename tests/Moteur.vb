@@ -153,6 +153,14 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_recommandations_hauteur_limite_basse_a_45_degres()
+        ' Hutile = h − 0,065 − 0,035 et tan 45° = 1: h = 0,90 − 0,45/4 + 0,065 + 0,035 = 0,8875 m.
+        Modele.Poser(2, 2)
+        Semel.h = 0.85
+        Assert.Contains("< 45°- hauteur limite basse de la semelle:  88,75 cm", Note())
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_recommandations_contrainte_en_tete_de_pieu()
         ' σ = RmaxU/(Apieu·sin²αO): hp = 1,00 − 0,065 − 0,015 = 0,92 m, tan αO = 0,92/(0,90 − 0,45/4)
         ' = 1,168, sin²αO = 0,577, Apieu = π·0,60²/4 = 0,283 m², σ = 1,050/(0,283 × 0,577) = 6,43 MPa.
