@@ -188,7 +188,7 @@ Partial Public Class frmFerraillage
 
                                         EP1.SetError(txtStminCadreEclat, Msg)
                                         Verif = False
-                                    Else
+                                    ElseIf .stminCadreEclat <= .stMaxCadreEclat Then
                                         EP1.SetError(txtStminCadreEclat, "")
                                     End If
                                     If .stMaxCadreEclat < 0.04 Then
@@ -215,7 +215,7 @@ Partial Public Class frmFerraillage
 
                                         EP1.SetError(TxtEspmin, Msg)
                                         Verif = False
-                                    Else
+                                    ElseIf .Espmin <= .EspMax Then
                                         EP1.SetError(TxtEspmin, "")
                                     End If
                                     If .EspMax > 0.4 Then
@@ -231,7 +231,7 @@ Partial Public Class frmFerraillage
 
                                         EP1.SetError(TxtEspMax, Msg)
                                         Verif = False
-                                    Else
+                                    ElseIf .EspMax <= 0.4 Then
                                         EP1.SetError(TxtEspMax, "")
                                     End If
                             End Select
@@ -255,7 +255,7 @@ Partial Public Class frmFerraillage
 
                         EP1.SetError(TxtEspmin, Msg)
                         Verif = False
-                    Else
+                    ElseIf .Espmin <= .EspMax Then
                         EP1.SetError(TxtEspmin, "")
                     End If
                     If .EspMax > 0.4 Then
@@ -271,7 +271,7 @@ Partial Public Class frmFerraillage
 
                         EP1.SetError(TxtEspMax, Msg)
                         Verif = False
-                    Else
+                    ElseIf .EspMax <= 0.4 Then
                         EP1.SetError(TxtEspMax, "")
                     End If
                     '' verif cohérence acier
@@ -904,7 +904,7 @@ Partial Public Class frmFerraillage
             If (.CadreHA_ØProj > 0.001) Then
                 ChkBxTransversal.Checked = True
 
-                ' Only 6 to 12 mm are mapped back here. Any other stored value leaves the combo
+                ' 6 to 25 mm are mapped back here. Any other stored value leaves the combo
                 ' text unchanged while the box is still checked.
                 Select Case .CadreHA_ØProj
 
@@ -916,6 +916,14 @@ Partial Public Class frmFerraillage
                         CBoxTransversal.Text = CBoxTransversal.Items(2).ToString
                     Case 0.012
                         CBoxTransversal.Text = CBoxTransversal.Items(3).ToString
+                    Case 0.014
+                        CBoxTransversal.Text = CBoxTransversal.Items(4).ToString
+                    Case 0.016
+                        CBoxTransversal.Text = CBoxTransversal.Items(5).ToString
+                    Case 0.02
+                        CBoxTransversal.Text = CBoxTransversal.Items(6).ToString
+                    Case 0.025
+                        CBoxTransversal.Text = CBoxTransversal.Items(7).ToString
                 End Select
 
             Else
