@@ -93,7 +93,7 @@ Public Class clsAffaire
                 Case Else
                     ' Any type other than 1 or 3, including 4 (ELUA), stops in the debugger when
                     ' one is attached and is otherwise skipped.
-                    Debugger.Break()
+                    If Debugger.IsAttached Then Debugger.Break()
             End Select
         Next 'comb
     End Sub
