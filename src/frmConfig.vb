@@ -15,7 +15,7 @@ Public Class frmConfig
             ' Word.Application is looked up under HKEY_CLASSES_ROOT. Without that key the Word
             ' choice is hidden, so only the other two editors can be picked.
             CodeClé = My.Computer.Registry.ClassesRoot.OpenSubKey("Word.Application")
-            If CodeClé Is Nothing Then RbtnWord.Visible = False
+            If CodeClé Is Nothing Then RbtnWord.Visible = False Else CodeClé.Close()
 
             ' Any failure while filling the controls ends up in the message below and leaves the
             ' remaining controls as designed.
@@ -92,6 +92,7 @@ Public Class frmConfig
                 Else
                     ' A custom path equal to the default path is stored as mode 1, the default.
                     If LblData.Text = System.IO.Directory.GetCurrentDirectory().ToString & "\Data" Then
+                        Aff.msgData = LblData.Text
                         Aff.i_data = 1
                     Else
                         Aff.msgData = LblData.Text
@@ -110,6 +111,7 @@ Public Class frmConfig
                     Verif = False
                 Else
                     If LblResult.Text = System.IO.Directory.GetCurrentDirectory().ToString & "\Note_de_calcul" Then
+                        Aff.msgResult = LblResult.Text
                         Aff.i_result = 1
                     Else
                         Aff.msgResult = LblResult.Text
