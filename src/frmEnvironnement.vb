@@ -151,6 +151,15 @@ Public Class frmEnvironnement
         Dim Ok As DialogResult                              'Réponse à la boite de message
         Dim Var As clsSemelle = General.Semel               'Variable temporaire d'accès aux données
 
+        '- Remise à zéro des classes d'exposition avant relecture
+        With General.Semel
+            .XC1 = False : .XC2 = False : .XC3 = False : .XC4 = False
+            .XD1 = False : .XD2 = False : .XD3 = False
+            .XS1 = False : .XS2 = False : .XS3 = False
+            .XF1 = False : .XF2 = False : .XF3 = False : .XF4 = False
+            .XA1 = False : .XA2 = False : .XA3 = False
+        End With
+
         '>>>> Dans le cas où l'utilisateur préfère garder définir une valeur d'enrobage
         If ChkbEnrobage.Checked = True Then
 
@@ -509,6 +518,7 @@ Public Class frmEnvironnement
                 MessageBox.Show("Impossible d'accèder à Acrobat Reader!" & Environment.NewLine & "Lecture document CERIB abandonné.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
+            regKey.Close()
 
             ' DirectoryPath is the folder of the running executable, so the PDF must be installed
             ' next to it under this exact file name.
