@@ -162,6 +162,7 @@ Public Class frmGeom
     End Sub
     Private Sub RbtnRectangulaire_CheckedChanged(sender As Object, e As EventArgs) Handles RbtnRectangulaire.CheckedChanged
         If RbtnRectangulaire.Checked Then
+            lblPoteaubx.Text = "Longueur du poteau bx :"
             lblPoteauby.Visible = True
             lblPoteauby_m.Visible = True
             TxtPy.Visible = True
@@ -571,7 +572,6 @@ Public Class frmGeom
             End Select
 
             If General.Poto.Defini = False Then
-                message &= "Les dimensions du poteau n'ont pas été renseignées." & System.Environment.NewLine
                 Verif = False
             End If
         End With
