@@ -312,12 +312,16 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' Same sizes per Support as in Dessin_Ferraillage_Eclatement, so marks match between
             ' the two drawings.
             Case 1, 2
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 1)
                 penTrait = New Pen(Color.Black, 2)
                 Ltheta = 8
                 Ltrait = 10
                 stheta = 40
             Case 3
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 0.2)
                 penTrait = New Pen(Color.Black, 1)
                 Ltheta = 1
@@ -403,6 +407,10 @@ Partial Module Affichage_Coffrage_Ferraillage
                 g.DrawEllipse(penFer, x1, y1, Ltheta, Ltheta)
             Next compteur1
         End With
+        Font.Dispose()
+        Brush.Dispose()
+        penFer.Dispose()
+        penTrait.Dispose()
     End Sub
 
     '****************************************************************************************************
@@ -430,12 +438,16 @@ Partial Module Affichage_Coffrage_Ferraillage
         Select Case Support
             ' Same sizes per Support as the other bar drawings, so marks match between them.
             Case 1, 2
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 1)
                 penTrait = New Pen(Color.Black, 2)
                 Ltheta = 8
                 Ltrait = 10
                 stheta = 40
             Case 3
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 0.2)
                 penTrait = New Pen(Color.Black, 1)
                 Ltheta = 1
@@ -540,6 +552,10 @@ Partial Module Affichage_Coffrage_Ferraillage
             g.DrawEllipse(penFer, xt, yt, largeur_dessin, largeur_dessin)          ' ronds entourant la cote
             '
         End With
+        Font.Dispose()
+        Brush.Dispose()
+        penFer.Dispose()
+        penTrait.Dispose()
         '
     End Sub
 
@@ -571,13 +587,17 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' Mathcad gets a 0.1 hairline, and any other Support value keeps the default pen from
             ' the declaration.
             Case 1
+                pen.Dispose()
                 pen = New Pen(Color.Black, 1)
             Case 2
+                pen.Dispose()
                 pen = New Pen(Color.Black, 1)
             Case 3
+                pen.Dispose()
                 pen = New Pen(Color.Black, 0.1)
         End Select
         '
+        Brush.Dispose()
         Brush = New SolidBrush(Color.Black)
         '
         '        
@@ -607,10 +627,13 @@ Partial Module Affichage_Coffrage_Ferraillage
         ' title font.
         Select Case Support
             Case 1
+                Font.Dispose()
                 Font = New Font("Times New Roman", 10, FontStyle.Regular)
             Case 2
+                Font.Dispose()
                 Font = New Font("Times New Roman", 10, FontStyle.Regular)
             Case 3
+                Font.Dispose()
                 Font = New Font("Times New Roman", 8, FontStyle.Regular)
         End Select
         '
@@ -803,6 +826,9 @@ Partial Module Affichage_Coffrage_Ferraillage
         '
         '     Ecriture des compléments et du tableau d'acier bidon
         Ecriture_complements_Dessin_Ndc(g, Support, Brush, Font, DimensionsTexte, origineX, Y)
+        Font.Dispose()
+        Brush.Dispose()
+        pen.Dispose()
     End Sub
 #End Region
 

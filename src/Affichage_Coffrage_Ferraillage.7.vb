@@ -158,6 +158,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         'Trace la ligne horizontale
         y1 = oriY + H_lig1 + i_tot * H_Lig2
         g.DrawLine(mypen, oriX, y1, oriX + L_col1 + L_col2 + L_col3 + L_col4, y1)
+        If Support >= 1 AndAlso Support <= 3 Then myFont.Dispose()
 
     End Sub
 
@@ -303,6 +304,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         'Trace la ligne horizontale
         y1 = oriY + H_lig1 + i_tot * H_Lig2
         g.DrawLine(mypen, oriX, y1, oriX + L_col1 + L_col2 + L_col3 + L_col4, y1)
+        If Support >= 1 AndAlso Support <= 3 Then myFont.Dispose()
 
     End Sub
 

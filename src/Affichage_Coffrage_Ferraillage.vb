@@ -102,9 +102,11 @@ Partial Module Affichage_Coffrage_Ferraillage
         End With
         Select Case Support
             Case 1, 2
+                Police1.Dispose()
                 Police1 = New Font("Times New Roman", 24, FontStyle.Bold)
                 Y = 25
             Case 3
+                Police1.Dispose()
                 Police1 = New Font("Times New Roman", 16, FontStyle.Bold)
                 Y = 5
         End Select
@@ -301,6 +303,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         End Select
         Elevation_Semelle(g, Support, OriX, OriY, red)
         Nomenclature_Semelle(g, Support, largeur, Hauteur)
+        curse.Dispose() : Police1.Dispose() : Brosse.Dispose()
 
     End Sub
     ''' <summary>
@@ -530,6 +533,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         With Semel
             Select Case Support
                 Case 1, 2
+                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
                     Trembadence = New Pen(Color.Black, 1)
                     tmcurse = New Pen(Color.Black, 2)
                     Police2 = New Font("Times New Roman", 16, FontStyle.Bold)
@@ -537,6 +541,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     Espace2 = 30
                     Espace3 = 4
                 Case 3
+                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
                     Trembadence = New Pen(Color.Black, 0.2)
                     tmcurse = New Pen(Color.Black, 1)
                     Police2 = New Font("Times New Roman", 12, FontStyle.Bold)
@@ -657,5 +662,6 @@ Partial Module Affichage_Coffrage_Ferraillage
             End If
 
         End With
+        Police1.Dispose() : Police2.Dispose() : Brosse.Dispose() : Trembadence.Dispose() : tmcurse.Dispose()
     End Sub
 End Module

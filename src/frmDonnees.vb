@@ -86,6 +86,7 @@ Public Class frmDonnees
 
 
             txt = "ELEVATION suivant XOZ"
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 12, FontStyle.Regular)
             size = g.MeasureString(txt, myFont)
             txt_x = CType(L / 2 - size.Width / 2, Single)
@@ -104,20 +105,24 @@ Public Class frmDonnees
             coordY = CType(Hauteur - red * 0.6, Single)
             Dim depth = Hauteur - red * (h + 0.6)
             coordY = CType(coordY - 0.5 * depth, Single)
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 9, FontStyle.Regular)
             Dessin_Semelle_Elevation(g, myBrush_noir, myFont, coordX, coordY, red, 1)
 
 
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 12, FontStyle.Regular)
             txt = "ELEVATION suivant YOZ"
             size = g.MeasureString(txt, myFont)
             txt_x = CType(L + L / 2 - size.Width / 2, Single)
             g.DrawString(txt, myFont, myBrush_noir, txt_x - 0, cadreY)
             coordX = CType(L + L / 2 - red * 0.5 * .by, Single)
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 9, FontStyle.Regular)
             Dessin_Semelle_Elevation(g, myBrush_noir, myFont, coordX, coordY, red, 2)
 
             txt = "VUE EN PLAN"
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 12, FontStyle.Regular)
             size = g.MeasureString(txt, myFont)
             coordX = CType(2 * L + L / 2 - size.Width / 2, Single)
@@ -134,6 +139,7 @@ Public Class frmDonnees
 
 
         End With
+        mypen.Dispose() : thick_pen.Dispose() : mydashpen.Dispose() : fin_pen.Dispose() : myFont.Dispose() : myBrush.Dispose() : myBrush_noir.Dispose()
 
 
     End Sub
@@ -355,6 +361,7 @@ Public Class frmDonnees
 
 
         End With ' Bx, By, H
+        mypen.Dispose() : thick_pen.Dispose()
 
     End Sub
 
@@ -432,6 +439,7 @@ Public Class frmDonnees
             End Select
 
         End With ''with
+        SemellColor.Dispose()
 
     End Sub
 
