@@ -693,6 +693,7 @@ Public Class frmSemelle
                                         "Impossible d'afficher la note de calcul", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     Else
+                        supportedapp.Close()
                         Dim AppPath As String = My.Application.Info.DirectoryPath
                         Dim pstart As New ProcessStartInfo("wordpad.exe")
                         pstart.WindowStyle = ProcessWindowStyle.Normal
@@ -706,6 +707,7 @@ Public Class frmSemelle
                                         "Impossible d'afficher la note de calcul", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     Else
+                        supportedapp.Close()
                         Dim AppPath As String = My.Application.Info.DirectoryPath
                         Dim pstart As New ProcessStartInfo("word.exe")
                         pstart.WindowStyle = ProcessWindowStyle.Normal
@@ -803,6 +805,7 @@ Public Class frmSemelle
                                         "Impossible d'afficher le métré", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     Else
+                        supportedapp.Close()
                         'Lancement Wordpad
                         Dim AppPath As String = My.Application.Info.DirectoryPath
                         Dim pstart As New ProcessStartInfo("wordpad.exe")
@@ -817,6 +820,7 @@ Public Class frmSemelle
                                         "Impossible d'afficher le métré", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     Else
+                        supportedapp.Close()
                         'Lancement Word
                         Dim AppPath As String = My.Application.Info.DirectoryPath
                         Dim pstart As New ProcessStartInfo("word.exe")
@@ -895,6 +899,7 @@ Public Class frmSemelle
                                 "Lecture manuel d'utilisation abandonné.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             Else
+                supportedapp.Close()
                 Dim AppPath As String = My.Application.Info.DirectoryPath
                 'Appel du fichier pdf dans Acrobat Reader
                 Dim pstart As New ProcessStartInfo("AcroRd32.exe")
