@@ -12,7 +12,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
         Dim msg As String = String.Empty 'chaîne de caractères utilisé pour remplir les message à envoyer dans les Message Box.
         Dim Chasses(2), Chasse_ELU(2) As Integer 'Indices de combinaison.
         Dim i_Chasse As Integer 'Compteur des chasses.
-        Dim ihim_mrtf As Integer
+        Dim i_msg As Integer
 
         ' This must run first. It empties the warnings and bar lists that the calculations then
         ' fill.
@@ -90,8 +90,8 @@ Partial Module Calcul_Semelle_Pieux_EC2
         rtf.NewLine()
         rtf.NewLine()
         If General.Aff.msg_Avertiss.Count > 0 Then
-            For ihim_mrtf = 0 To General.Aff.msg_Avertiss.Count - 1
-                rtf.WriteString(General.Aff.msg_Avertiss.Item(ihim_mrtf).ToString)
+            For i_msg = 0 To General.Aff.msg_Avertiss.Count - 1
+                rtf.WriteString(General.Aff.msg_Avertiss.Item(i_msg).ToString)
                 rtf.NewLine()
             Next
         Else
