@@ -279,7 +279,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             Case 3
                 myFont = New Font("Times New Roman", 6, FontStyle.Regular)
         End Select
-        Dim Papi As Double
+        Dim ØDM As Double
         With Semel
             Select Case .type
                 Case 1
@@ -318,7 +318,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
+                                    ØDM = Dm_At(nBAR_X)
                                 Case 2 '2eme lit aciers (axe y-y)
                                     '
                                     ' on ecrit la longueur de la barre
@@ -342,7 +342,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
+                                    ØDM = Dm_At(nBAR_X)
                                 ' Stirrup row: the width and height labels are bx and by less both
                                 ' lateral covers.
                                 Case 3 ' cadres
@@ -366,7 +366,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
+                                    ØDM = Dm_At(nBAR_X)
                             End Select
                         Case 2
                             Select Case Semel.Modele_Arma_1pieu
@@ -393,8 +393,8 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
-                                ' Models 2 to 4 draw no labels and leave Papi at 0.
+                                    ØDM = Dm_At(nBAR_X)
+                                ' Models 2 to 4 draw no labels and leave ØDM at 0.
                                 Case 2
                                 Case 3
                                 Case 4
@@ -428,7 +428,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
+                                    ØDM = Dm_At(nBAR_X)
                                 Case 2 '2eme lit aciers (axe y-y)
                                     '
                                     ' on ecrit la longueur de la barre
@@ -452,7 +452,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
+                                    ØDM = Dm_At(nBAR_X)
                                 Case 3 ' cadres
                                     '
                                     ' on ecrit la longueur de la barre
@@ -477,7 +477,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                                     LargeurSize = g.MeasureString(texte, myFont)
                                     g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                                     '
-                                    Papi = Dm_At(nBAR_X)
+                                    ØDM = Dm_At(nBAR_X)
                             End Select
 
                     End Select
@@ -509,7 +509,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                             LargeurSize = g.MeasureString(texte, myFont)
                             g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                             '
-                            Papi = Dm_At(nBAR_X)
+                            ØDM = Dm_At(nBAR_X)
                         Case 1
                             '
                             ' on ecrit la longueur de la barre
@@ -533,19 +533,19 @@ Partial Module Affichage_Coffrage_Ferraillage
                             LargeurSize = g.MeasureString(texte, myFont)
                             g.DrawString(texte, myFont, myBrush, xdebut2 - D_arc - LargeurSize.Width, yfin)
                             '
-                            Papi = Dm_At(nBAR_X)
+                            ØDM = Dm_At(nBAR_X)
                     End Select
 
             End Select
         End With
 
-        ' Papi is in metres and shown in cm. It stays 0 when no branch above assigned it, and the
+        ' ØDM is in metres and shown in cm. It stays 0 when no branch above assigned it, and the
         ' "#.0" format prints that as ".0". Support 1 adds the "Ø = ... cm" wording; the other
         ' media show the bare number.
         If Support = 1 Then
-            texte = "Ø = " & (Papi * 100).ToString("#.0") & " cm"
+            texte = "Ø = " & (ØDM * 100).ToString("#.0") & " cm"
         Else
-            texte = (Papi * 100).ToString("#.0")
+            texte = (ØDM * 100).ToString("#.0")
         End If
 
         Select Case Support
