@@ -321,24 +321,24 @@ Partial Module Affichage_Coffrage_Ferraillage
         Dim Police1 As New Font("Times New Roman", 8)
         Dim Police2 As New Font("Times New Roman", 12)
         Dim Brosse As New SolidBrush(Color.Black)
-        Dim Trembadence As New Pen(Color.Black, 1)
-        Dim tmcurse As New Pen(Color.Black, 1)
+        Dim Trait_Fin As New Pen(Color.Black, 1)
+        Dim Trait_Fort As New Pen(Color.Black, 1)
         Dim texte As String = String.Empty
 
         With General.Semel
             Select Case Support
                 Case 1, 2
-                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
-                    Trembadence = New Pen(Color.Black, 1)
-                    tmcurse = New Pen(Color.Black, 2)
+                    Trait_Fin.Dispose() : Trait_Fort.Dispose() : Police2.Dispose()
+                    Trait_Fin = New Pen(Color.Black, 1)
+                    Trait_Fort = New Pen(Color.Black, 2)
                     Police2 = New Font("Times New Roman", 16, FontStyle.Bold)
                     Espace = 15
                     Espace2 = 30
                     Espace3 = 4
                 Case 3
-                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
-                    Trembadence = New Pen(Color.Black, 0.2)
-                    tmcurse = New Pen(Color.Black, 1)
+                    Trait_Fin.Dispose() : Trait_Fort.Dispose() : Police2.Dispose()
+                    Trait_Fin = New Pen(Color.Black, 0.2)
+                    Trait_Fort = New Pen(Color.Black, 1)
                     Police2 = New Font("Times New Roman", 12, FontStyle.Bold)
                     Espace = 5
                     Espace2 = 10
@@ -355,19 +355,19 @@ Partial Module Affichage_Coffrage_Ferraillage
                     texte = (.by * 100).ToString("#0")
             End Select
             C = OriY - red * .h
-            g.DrawLine(tmcurse, OriX, OriY, OriX, C)
-            g.DrawLine(tmcurse, px, OriY, px, C)
-            g.DrawLine(tmcurse, OriX, C, px, C)
-            g.DrawLine(tmcurse, OriX, OriY, px, OriY)
+            g.DrawLine(Trait_Fort, OriX, OriY, OriX, C)
+            g.DrawLine(Trait_Fort, px, OriY, px, C)
+            g.DrawLine(Trait_Fort, OriX, C, px, C)
+            g.DrawLine(Trait_Fort, OriX, OriY, px, OriY)
             sizef = g.MeasureString(texte, Police1)
             ' The width dimension line sits two text heights below the underside, with its value
             ' written one text height below, between the line and the cap.
             Y2 = OriY + 2 * sizef.Height
-            g.DrawLine(Trembadence, OriX, Y2, px, Y2)
+            g.DrawLine(Trait_Fin, OriX, Y2, px, Y2)
             ' Short diagonal strokes of half-length Espace3 mark dimension ends, the tick style
             ' used throughout.
-            g.DrawLine(Trembadence, OriX - Espace3, Y2 + Espace3, OriX + Espace3, Y2 - Espace3)
-            g.DrawLine(Trembadence, px - Espace3, Y2 + Espace3, px + Espace3, Y2 - Espace3)
+            g.DrawLine(Trait_Fin, OriX - Espace3, Y2 + Espace3, OriX + Espace3, Y2 - Espace3)
+            g.DrawLine(Trait_Fin, px - Espace3, Y2 + Espace3, px + Espace3, Y2 - Espace3)
             g.DrawString(texte, Police1, Brosse, (OriX + px) / 2 - sizef.Width / 2, OriY + sizef.Height)
             Select Case Coupe
                 Case 1
@@ -423,19 +423,19 @@ Partial Module Affichage_Coffrage_Ferraillage
                     End Select
 
             End Select
-            g.DrawLine(tmcurse, pieuX, OriY, pieuX, Y2)
-            g.DrawLine(tmcurse, pieuX2, OriY, pieuX2, Y2)
-            Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
+            g.DrawLine(Trait_Fort, pieuX, OriY, pieuX, Y2)
+            g.DrawLine(Trait_Fort, pieuX2, OriY, pieuX2, Y2)
+            Trait_Fin.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
             ' A dash-dot line reaching Espace past each side marks where the pile stub is cut off.
-            g.DrawLine(Trembadence, pieuX - Espace, Y2, pieuX2 + Espace, Y2)
+            g.DrawLine(Trait_Fin, pieuX - Espace, Y2, pieuX2 + Espace, Y2)
             If pieuY > 0.00001 Then
-                Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
-                g.DrawLine(tmcurse, pieuY, OriY, pieuY, Y2)
-                g.DrawLine(tmcurse, pieuLy, OriY, pieuLy, Y2)
-                Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
-                g.DrawLine(Trembadence, pieuY - Espace, Y2, pieuLy + Espace, Y2)
+                Trait_Fin.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
+                g.DrawLine(Trait_Fort, pieuY, OriY, pieuY, Y2)
+                g.DrawLine(Trait_Fort, pieuLy, OriY, pieuLy, Y2)
+                Trait_Fin.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
+                g.DrawLine(Trait_Fin, pieuY - Espace, Y2, pieuLy + Espace, Y2)
             End If
-            Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
+            Trait_Fin.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
 
             If .type = 3 Then
                 Y = OriY + red * 3 * General.Barrette.amorce / 4
@@ -445,9 +445,9 @@ Partial Module Affichage_Coffrage_Ferraillage
                 texte = "Ø pieu: " & (General.Pieu.Øpieu * 100).ToString("#0")
             End If
             sizef = g.MeasureString(texte, Police1)
-            g.DrawLine(Trembadence, pieuX, Y, pieuX2 + Espace2 + sizef.Width, Y)
-            g.DrawLine(Trembadence, pieuX - Espace3, Y + Espace3, pieuX + Espace3, Y - Espace3)
-            g.DrawLine(Trembadence, pieuX2 - Espace3, Y + Espace3, pieuX2 + Espace3, Y - Espace3)
+            g.DrawLine(Trait_Fin, pieuX, Y, pieuX2 + Espace2 + sizef.Width, Y)
+            g.DrawLine(Trait_Fin, pieuX - Espace3, Y + Espace3, pieuX + Espace3, Y - Espace3)
+            g.DrawLine(Trait_Fin, pieuX2 - Espace3, Y + Espace3, pieuX2 + Espace3, Y - Espace3)
             g.DrawString(texte, Police1, Brosse, pieuX2 + Espace2, Y - sizef.Height)
             ' Coupe Poteau
             Select Case Coupe
@@ -461,11 +461,11 @@ Partial Module Affichage_Coffrage_Ferraillage
             C = OriY - red * .h
             ' The column stub rises from the cap top by its stub length.
             Y2 = OriY - red * (.h + General.Poto.amorce)
-            g.DrawLine(tmcurse, px, C, px, Y2)
-            g.DrawLine(tmcurse, pieuX2, C, pieuX2, Y2)
-            Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
-            g.DrawLine(Trembadence, px - Espace, Y2, pieuX2 + Espace, Y2)
-            Trembadence.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
+            g.DrawLine(Trait_Fort, px, C, px, Y2)
+            g.DrawLine(Trait_Fort, pieuX2, C, pieuX2, Y2)
+            Trait_Fin.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
+            g.DrawLine(Trait_Fin, px - Espace, Y2, pieuX2 + Espace, Y2)
+            Trait_Fin.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
 
             Y = OriY - red * (.h + General.Poto.amorce / 2)
             Select Case General.Poto.CoffragePoteau
@@ -479,9 +479,9 @@ Partial Module Affichage_Coffrage_Ferraillage
 
             End Select
             sizef = g.MeasureString(texte, Police1)
-            g.DrawLine(Trembadence, px, Y, pieuX2 + Espace2 + sizef.Width, Y)
-            g.DrawLine(Trembadence, px - Espace3, Y + Espace3, px + Espace3, Y - Espace3)
-            g.DrawLine(Trembadence, pieuX2 - Espace3, Y + Espace3, pieuX2 + Espace3, Y - Espace3)
+            g.DrawLine(Trait_Fin, px, Y, pieuX2 + Espace2 + sizef.Width, Y)
+            g.DrawLine(Trait_Fin, px - Espace3, Y + Espace3, px + Espace3, Y - Espace3)
+            g.DrawLine(Trait_Fin, pieuX2 - Espace3, Y + Espace3, pieuX2 + Espace3, Y - Espace3)
             g.DrawString(texte, Police1, Brosse, pieuX2 + Espace2, Y - sizef.Height)
 
             Select Case Coupe
@@ -503,15 +503,15 @@ Partial Module Affichage_Coffrage_Ferraillage
 
             Y = OriY - red * .h
 
-            g.DrawLine(Trembadence, OriX - Espace2, OriY, OriX - Espace2, Y)
-            g.DrawLine(Trembadence, OriX - Espace2 - Espace3, OriY + Espace3, OriX - Espace2 + Espace3, OriY - Espace3)
-            g.DrawLine(Trembadence, OriX - Espace2 - Espace3, Y + Espace3, OriX - Espace2 + Espace3, Y - Espace3)
+            g.DrawLine(Trait_Fin, OriX - Espace2, OriY, OriX - Espace2, Y)
+            g.DrawLine(Trait_Fin, OriX - Espace2 - Espace3, OriY + Espace3, OriX - Espace2 + Espace3, OriY - Espace3)
+            g.DrawLine(Trait_Fin, OriX - Espace2 - Espace3, Y + Espace3, OriX - Espace2 + Espace3, Y - Espace3)
             texte = (.h * 100).ToString("#0")
             sizef = g.MeasureString(texte, Police1)
             g.DrawString(texte, Police1, Brosse, OriX - Espace2 - sizef.Width, (OriY + Y) / 2 + sizef.Height / 2)
 
         End With
-        Police1.Dispose() : Police2.Dispose() : Brosse.Dispose() : Trembadence.Dispose() : tmcurse.Dispose()
+        Police1.Dispose() : Police2.Dispose() : Brosse.Dispose() : Trait_Fin.Dispose() : Trait_Fort.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the bars of a one-pile cap in one section: horizontal bars from CadreHA, and for
@@ -526,24 +526,24 @@ Partial Module Affichage_Coffrage_Ferraillage
         Dim Police1 As New Font("Times New Roman", 8)
         Dim Police2 As New Font("Times New Roman", 12)
         Dim Brosse As New SolidBrush(Color.Black)
-        Dim Trembadence As New Pen(Color.Black, 1)
-        Dim tmcurse As New Pen(Color.Black, 1)
+        Dim Trait_Fin As New Pen(Color.Black, 1)
+        Dim Trait_Fort As New Pen(Color.Black, 1)
         Dim texte As String = String.Empty
         Dim Semel As clsSemelle = General.Semel
         With Semel
             Select Case Support
                 Case 1, 2
-                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
-                    Trembadence = New Pen(Color.Black, 1)
-                    tmcurse = New Pen(Color.Black, 2)
+                    Trait_Fin.Dispose() : Trait_Fort.Dispose() : Police2.Dispose()
+                    Trait_Fin = New Pen(Color.Black, 1)
+                    Trait_Fort = New Pen(Color.Black, 2)
                     Police2 = New Font("Times New Roman", 16, FontStyle.Bold)
                     Espace = 15
                     Espace2 = 30
                     Espace3 = 4
                 Case 3
-                    Trembadence.Dispose() : tmcurse.Dispose() : Police2.Dispose()
-                    Trembadence = New Pen(Color.Black, 0.2)
-                    tmcurse = New Pen(Color.Black, 1)
+                    Trait_Fin.Dispose() : Trait_Fort.Dispose() : Police2.Dispose()
+                    Trait_Fin = New Pen(Color.Black, 0.2)
+                    Trait_Fort = New Pen(Color.Black, 1)
                     Police2 = New Font("Times New Roman", 12, FontStyle.Bold)
                     Espace = 5
                     Espace2 = 10
@@ -575,7 +575,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Y = Y2 + red * st
                 g.FillEllipse(Brosse, X2, Y - D / 2, D, D)
                 g.FillEllipse(Brosse, X3 - Espace3, Y - D / 2, D, D)
-                g.DrawLine(Trembadence, X2, Y, X3, Y)
+                g.DrawLine(Trait_Fin, X2, Y, X3, Y)
             Next
             If .Methode_de_Calcul = 2 Then
                 ' Vertical bars move one dot width inward so they run inside the horizontal bar
@@ -586,19 +586,19 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Y2 = OriY - red * (.enrInf + 0.02)
                 Y2 = Y2 - D
                 Y3 = OriY - red * (.h - .enrSup - 0.02)
-                g.DrawLine(Trembadence, X2, Y2, X2, Y3)
+                g.DrawLine(Trait_Fin, X2, Y2, X2, Y3)
                 ' Half-circle arcs of diameter D plus short straight legs form the end hooks at
                 ' top and bottom.
-                g.DrawArc(Trembadence, X2, Y3 - D / 2, D, D, 0, -180)
-                g.DrawArc(Trembadence, X2, Y2, D, D, 0, 180)
-                g.DrawLine(Trembadence, X2 + D, Y3, X2 + D, Y3 + 2 * D)
-                g.DrawLine(Trembadence, X2 + D, Y2, X2 + D, Y2 - D)
+                g.DrawArc(Trait_Fin, X2, Y3 - D / 2, D, D, 0, -180)
+                g.DrawArc(Trait_Fin, X2, Y2, D, D, 0, 180)
+                g.DrawLine(Trait_Fin, X2 + D, Y3, X2 + D, Y3 + 2 * D)
+                g.DrawLine(Trait_Fin, X2 + D, Y2, X2 + D, Y2 - D)
                 X3 = X3 - D
-                g.DrawLine(Trembadence, X3, Y2, X3, Y3)
-                g.DrawArc(Trembadence, X3 - D, Y3 - D / 2, D, D, 0, -180)
-                g.DrawArc(Trembadence, X3 - D, Y2, D, D, 0, 180)
-                g.DrawLine(Trembadence, X3 - D, Y3, X3 - D, Y3 + 2 * D)
-                g.DrawLine(Trembadence, X3 - D, Y2, X3 - D, Y2 - D)
+                g.DrawLine(Trait_Fin, X3, Y2, X3, Y3)
+                g.DrawArc(Trait_Fin, X3 - D, Y3 - D / 2, D, D, 0, -180)
+                g.DrawArc(Trait_Fin, X3 - D, Y2, D, D, 0, 180)
+                g.DrawLine(Trait_Fin, X3 - D, Y3, X3 - D, Y3 + 2 * D)
+                g.DrawLine(Trait_Fin, X3 - D, Y2, X3 - D, Y2 - D)
                 ' The call-out line for mark "2" runs between the first two horizontal bars, so
                 ' CadreHA.st needs at least two entries on this path.
                 Y = Y3 + red * (.CadreHA.st(0) + .CadreHA.st(1)) / 2
@@ -607,9 +607,9 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Else
                     cenX = OriX + red * .by + Espace2
                 End If
-                g.DrawLine(Trembadence, X2 - D, Y, cenX, Y)
-                g.DrawLine(Trembadence, X2 - Espace3, Y + Espace3, X2 + Espace3, Y - Espace3)
-                g.DrawLine(Trembadence, X3 - Espace3, Y + Espace3, X3 + Espace3, Y - Espace3)
+                g.DrawLine(Trait_Fin, X2 - D, Y, cenX, Y)
+                g.DrawLine(Trait_Fin, X2 - Espace3, Y + Espace3, X2 + Espace3, Y - Espace3)
+                g.DrawLine(Trait_Fin, X3 - Espace3, Y + Espace3, X3 + Espace3, Y - Espace3)
 
                 texte = "2"
                 sizef = g.MeasureString(texte, Police1)
@@ -618,7 +618,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 pieuX = cenX + Di / 2 - sizef.Width / 2
                 pieuY = Y - sizef.Height / 2
                 g.DrawString(texte, Police1, Brosse, pieuX, pieuY)
-                g.DrawEllipse(Trembadence, cenX, pieuY, Di, Di)
+                g.DrawEllipse(Trait_Fin, cenX, pieuY, Di, Di)
 
                 Select Case Coupe
                     Case 1
@@ -630,13 +630,13 @@ Partial Module Affichage_Coffrage_Ferraillage
                             For i = 1 To .nepingleY
 
                                 X2 = X2 + red * st
-                                g.DrawLine(Trembadence, X2, Y2, X2, Y3)
+                                g.DrawLine(Trait_Fin, X2, Y2, X2, Y3)
                                 ' Each pin also gets a tick on the mark "2" call-out line.
-                                g.DrawLine(Trembadence, X2 - Espace3, Y + Espace3, X2 + Espace3, Y - Espace3)
-                                g.DrawArc(Trembadence, X2, Y3 - D / 2, D, D, 0, -180)
-                                g.DrawArc(Trembadence, X2, Y2, D, D, 0, 180)
-                                g.DrawLine(Trembadence, X2 + D, Y3, X2 + D, Y3 + 2 * D)
-                                g.DrawLine(Trembadence, X2 + D, Y2, X2 + D, Y2 - D)
+                                g.DrawLine(Trait_Fin, X2 - Espace3, Y + Espace3, X2 + Espace3, Y - Espace3)
+                                g.DrawArc(Trait_Fin, X2, Y3 - D / 2, D, D, 0, -180)
+                                g.DrawArc(Trait_Fin, X2, Y2, D, D, 0, 180)
+                                g.DrawLine(Trait_Fin, X2 + D, Y3, X2 + D, Y3 + 2 * D)
+                                g.DrawLine(Trait_Fin, X2 + D, Y2, X2 + D, Y2 - D)
                             Next
                         End If
                     Case 2
@@ -647,12 +647,12 @@ Partial Module Affichage_Coffrage_Ferraillage
                             For i = 1 To .nepingleX
 
                                 X2 = X2 + red * st
-                                g.DrawLine(Trembadence, X2, Y2, X2, Y3)
-                                g.DrawLine(Trembadence, X2 - Espace3, Y + Espace3, X2 + Espace3, Y - Espace3)
-                                g.DrawArc(Trembadence, X2, Y3 - D / 2, D, D, 0, -180)
-                                g.DrawArc(Trembadence, X2, Y2, D, D, 0, 180)
-                                g.DrawLine(Trembadence, X2 + D, Y3, X2 + D, Y3 + 2 * D)
-                                g.DrawLine(Trembadence, X2 + D, Y2, X2 + D, Y2 - D)
+                                g.DrawLine(Trait_Fin, X2, Y2, X2, Y3)
+                                g.DrawLine(Trait_Fin, X2 - Espace3, Y + Espace3, X2 + Espace3, Y - Espace3)
+                                g.DrawArc(Trait_Fin, X2, Y3 - D / 2, D, D, 0, -180)
+                                g.DrawArc(Trait_Fin, X2, Y2, D, D, 0, 180)
+                                g.DrawLine(Trait_Fin, X2 + D, Y3, X2 + D, Y3 + 2 * D)
+                                g.DrawLine(Trait_Fin, X2 + D, Y2, X2 + D, Y2 - D)
                             Next
                         End If
                 End Select
@@ -662,6 +662,6 @@ Partial Module Affichage_Coffrage_Ferraillage
             End If
 
         End With
-        Police1.Dispose() : Police2.Dispose() : Brosse.Dispose() : Trembadence.Dispose() : tmcurse.Dispose()
+        Police1.Dispose() : Police2.Dispose() : Brosse.Dispose() : Trait_Fin.Dispose() : Trait_Fort.Dispose()
     End Sub
 End Module
