@@ -89,7 +89,6 @@ Partial Module Affichage_Coffrage_Ferraillage
     ''' </summary>
     Private Sub Dessin_semelle_1_pieu(ByVal g As Graphics, ByVal Support As Integer, ByVal largeur As Integer, ByVal Hauteur As Integer, ByVal red As Double)
 
-        Dim curse As New Pen(Color.Black, 1)
         Dim Police1 As New Font("Times New Roman", 24)
         Dim Brosse As New SolidBrush(Color.Black)
         Dim sx, Y As Single
@@ -303,7 +302,7 @@ Partial Module Affichage_Coffrage_Ferraillage
         End Select
         Elevation_Semelle(g, Support, OriX, OriY, red)
         Nomenclature_Semelle(g, Support, largeur, Hauteur)
-        curse.Dispose() : Police1.Dispose() : Brosse.Dispose()
+        Police1.Dispose() : Brosse.Dispose()
 
     End Sub
     ''' <summary>
