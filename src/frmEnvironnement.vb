@@ -135,9 +135,6 @@ Public Class frmEnvironnement
     ''' --------------------------------------------------------------------------------------------------------------------------
     Private Sub Lecture_Onglet_Environnement(ByVal i As Integer, ByRef Verif As Boolean)
 
-        '- Déclaration des variables locales
-        Dim vrai As Boolean = True                  'NFA
-
         '- Récupération du Béton de propreté
         If ChkbBetondeProprete.Checked = True Then General.Semel.BetonProprete = True Else General.Semel.BetonProprete = False
         ' These two flags are stored before the cover checks because the Select blocks below
@@ -183,8 +180,7 @@ Public Class frmEnvironnement
                         ' This assigns rather than appends, so it starts the warning text. The
                         ' following checks append each message after a new line.
                         If .enrLat < 0.065 Then Texte = "Durabilité: suivant l'article 4.4.1.3(4) de l'EN1992-1-1, l'enrobage latéral doit être supérieur ou égal à 65mm et le projet ne prévoit qu'un enrobage de" & (.enrLat * 1000).ToString("#0") & "mm."
-                    ' vrai is never changed from True, so this arm is the True case.
-                    Case vrai
+                    Case True
                         If .enrLat < 0.03 Then Texte = "Durabilité: suivant l'article 4.4.1.3(4) de l'EN1992-1-1, l'enrobage latéral doit être supérieur ou égal à 30mm et le projet ne prévoit qu'un enrobage de" & (.enrLat * 1000).ToString("#0") & "mm."
                 End Select
 
@@ -195,7 +191,7 @@ Public Class frmEnvironnement
                 Select Case .BetonProprete
                     Case False
                         If .enrInf < 0.065 Then Texte &= Environment.NewLine & "Durabilité: suivant l'article 4.4.1.3(4) de l'EN1992-1-1, l'enrobage inférieur doit être supérieur ou égal à 65mm et le projet ne prévoit qu'un enrobage de" & (.enrInf * 1000).ToString("#0") & "mm."
-                    Case vrai
+                    Case True
                         If .enrInf < 0.03 Then Texte &= Environment.NewLine & "Durabilité: suivant l'article 4.4.1.3(4) de l'EN1992-1-1, l'enrobage inférieur doit être supérieur ou égal à 30mm et le projet ne prévoit qu'un enrobage de" & (.enrInf * 1000).ToString("#0") & "mm."
                 End Select
                 ' Each cover must also lie between its stored minimum and 0.1 m. Top and lateral
