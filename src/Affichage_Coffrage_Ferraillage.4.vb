@@ -447,7 +447,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' ticks run to it.
             width = CSng(oriX + red * .bx)
             height = CSng(red * .by)
-            oriX_ = CSng(oriX)
+            oriX_ = oriX
             oriY_ = CSng(oriY - height)
 
             'El'évation
@@ -476,7 +476,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' mid-height.
             g.DrawString(sText, font, SDBTexte, width + Decal_McmV + taille.Width / 2, txtY)
 
-            oriX_ = CSng(oriX)
+            oriX_ = oriX
             ' The axis symbol sits 4*Decal_McmV below the lower-left corner. Each arm is
             ' Decal_McmV long and overshoots the origin by 5 px.
             oriY_ = CSng(oriY + 4 * Decal_McmV)

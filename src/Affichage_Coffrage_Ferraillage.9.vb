@@ -376,7 +376,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 xcx = CSng(oriX + red * (.by - .enrLat - .CadreHA.ØHA) - nB_Espace)
                 Dim Myint As Integer
                 If (.SecondaireTransHA.nepingleY = .CadreHA_H.st.Count) Then
-                    y1 = CSng(oriY)
+                    y1 = oriY
                     For i = 1 To .CadreHA_H.st.Count
                         y1 = CSng(y1 - red * .CadreHA_H.st(i - 1))
                         dy = y1 - nB_Espace
@@ -485,7 +485,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     mypen.Dispose()
                     mypen = New Pen(Color.Blue, 1)
                     x1 = CSng(oriX - 10)
-                    dy = CSng(oriY)
+                    dy = oriY
                     y1 = CSng(oriY - red * .h)
                     g.DrawLine(mypen, x1, dy, x1, y1)                  'total verticale de la hauteur de la semelle
                     g.DrawLine(mypen, x1 - 4, dy, x1 + 4, dy)           'petit trat vertical bas
@@ -498,7 +498,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                 Case 2
                     mypen = New Pen(Color.Blue, 1)
                     x1 = CSng(oriX - 10)
-                    dy = CSng(oriY)
+                    dy = oriY
                     y1 = CSng(oriY - red * .h)
                     g.DrawLine(mypen, x1, dy, x1, y1)                  'total verticale de la hauteur de la semelle
                     g.DrawLine(mypen, x1 - 4, dy, x1 + 4, dy)           'petit trat vertical bas
@@ -510,7 +510,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                     mypen.Dispose()
                     mypen = New Pen(Color.Blue, 0.1)
                     x1 = CSng(oriX - 10)
-                    dy = CSng(oriY)
+                    dy = oriY
                     y1 = CSng(oriY - red * .h)
                     g.DrawLine(mypen, x1, dy, x1, y1)                  'total verticale de la hauteur de la semelle
                     g.DrawLine(mypen, x1 - 2, dy, x1 + 2, dy)           'petit trat vertical bas
@@ -522,7 +522,7 @@ Partial Module Affichage_Coffrage_Ferraillage
             g.DrawString(libellé, myFont, myBrush, x1, dy)               'message "h"
             libellé = Format(.by * 100, "###")
             dim1 = g.MeasureString(libellé, myFont)                        'SizeF
-            x1 = CSng(oriX)
+            x1 = oriX
             xcx = CSng(oriX + red * .by)
             Select Case Support
                 Case 1, 2
@@ -559,7 +559,7 @@ Partial Module Affichage_Coffrage_Ferraillage
 
                     myFont.Dispose()
                     myFont = New Font("Times New Roman", 7, FontStyle.Regular)
-                    x1 = CSng(oriX)
+                    x1 = oriX
                     dy = CSng(oriY + 8)
                     g.DrawLine(mypen, x1, dy + 2, x1, dy - 2)            'premier trait vertical à gauche
                     x1 = CSng(oriX + red * (.enrLat + .CadreHA.ØHA + .LitInf(0).ØHA / 2))
@@ -567,12 +567,9 @@ Partial Module Affichage_Coffrage_Ferraillage
                     libellé = Format((.enrLat + .CadreHA.ØHA + .LitInf(0).ØHA / 2) * 100, "##.0")
                     dim1 = g.MeasureString(libellé, myFont)                        'SizeF
                     x1 = CSng(x1 - dim1.Width)
-                    dy = CSng(dy)
                     g.DrawString(libellé, myFont, myBrush, x1, dy)       'message "enrobage latérale + .LitInf(0).ØHA / 2"
                     x1 = CSng(oriX + red * (.by - .CadreHA.ØHA - .enrLat - .LitInf(0).ØHA / 2))
                     g.DrawLine(mypen, x1, dy + 2, x1, dy - 2)            'second trait vertical à droite
-                    x1 = CSng(x1)
-                    dy = CSng(dy)
                     g.DrawString(libellé, myFont, myBrush, x1, dy)       'message "enrobage latérale + .LitInf(0).ØHA / 2"
                     x1 = CSng(oriX + red * .by)
                     g.DrawLine(mypen, x1, dy + 2, x1, dy - 2)            'second trait vertical à droite
@@ -596,7 +593,7 @@ Partial Module Affichage_Coffrage_Ferraillage
 
                     myFont.Dispose()
                     myFont = New Font("Times New Roman", 6, FontStyle.Regular)
-                    x1 = CSng(oriX)
+                    x1 = oriX
                     dy = CSng(oriY + 2)
                     g.DrawLine(mypen, x1, dy + 1, x1, dy - 1)            'premier trait vertical à gauche
                     x1 = CSng(oriX + red * (.enrLat + .CadreHA.ØHA + .LitInf(0).ØHA / 2))
@@ -604,12 +601,9 @@ Partial Module Affichage_Coffrage_Ferraillage
                     libellé = Format((.enrLat + .CadreHA.ØHA + .LitInf(0).ØHA / 2) * 100, "##.0")
                     dim1 = g.MeasureString(libellé, myFont)                        'SizeF
                     x1 = CSng(x1 - dim1.Width)
-                    dy = CSng(dy)
                     g.DrawString(libellé, myFont, myBrush, x1, dy)       'message "enrobage latérale + .LitInf(0).ØHA / 2"
                     x1 = CSng(oriX + red * (.by - .CadreHA.ØHA - .enrLat - .LitInf(0).ØHA / 2))
                     g.DrawLine(mypen, x1, dy + 1, x1, dy - 1)            'second trait vertical à droite
-                    x1 = CSng(x1)
-                    dy = CSng(dy)
                     g.DrawString(libellé, myFont, myBrush, x1, dy)       'message "enrobage latérale + .LitInf(0).ØHA / 2"
                     x1 = CSng(oriX + red * .by)
                     g.DrawLine(mypen, x1, dy + 2, x1, dy - 2)            'second trait vertical à droite
