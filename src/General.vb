@@ -306,48 +306,48 @@ noErr:
     End Sub
 
     ''' <summary>
-    ''' Splits toto, lowercased and trimmed, into words in titi(1), titi(2) and so on; a run of
-    ''' spaces counts as one. Entries past the last word keep their old values, and titi(0) is not
+    ''' Splits ligne, lowercased and trimmed, into words in mots(1), mots(2) and so on; a run of
+    ''' spaces counts as one. Entries past the last word keep their old values, and mots(0) is not
     ''' written. At most 15 words fit in w. Example: "  Ab  1.5 2 " gives "ab", "1,5", "2".
     ''' </summary>
-    Private Sub LectureGen(ByVal toto As String, ByRef titi() As String)
+    Private Sub LectureGen(ByVal ligne As String, ByRef mots() As String)
 
         Dim w(15) As Integer
-        Dim Ltoto, wpos, j As Integer
+        Dim Lligne, wpos, j As Integer
         Dim str As String
 
-        toto = LCase(toto)
-        toto = Trim(toto)
+        ligne = LCase(ligne)
+        ligne = Trim(ligne)
 
-        titi(1) = Left(toto, 1)
+        mots(1) = Left(ligne, 1)
 
-        Ltoto = Len(toto)
+        Lligne = Len(ligne)
 
         wpos = 0
         w(1) = 1
-        titi(1) = toto
+        mots(1) = ligne
 
         Do
             wpos = wpos + 1
-            j = InStr(1, titi(wpos), " ")
+            j = InStr(1, mots(wpos), " ")
             w(wpos) = j
-            str = titi(wpos)
+            str = mots(wpos)
             If j <> 0 Then
-                titi(wpos) = Left(str, j - 1)
-                ' Ltoto is the length of the text still to split, so Right takes everything after
+                mots(wpos) = Left(str, j - 1)
+                ' Lligne is the length of the text still to split, so Right takes everything after
                 ' the first space.
-                titi(wpos + 1) = Right(str, Ltoto - j)
-                titi(wpos + 1) = Trim(titi(wpos + 1))
-                Ltoto = Len(titi(wpos + 1))
+                mots(wpos + 1) = Right(str, Lligne - j)
+                mots(wpos + 1) = Trim(mots(wpos + 1))
+                Lligne = Len(mots(wpos + 1))
             End If
         Loop Until w(wpos) = 0
 
         'Echange des "."
-        For Ltoto = 0 To wpos
+        For Lligne = 0 To wpos
             ' Only the first '.' of each word becomes ','; "a.b.c" gives "a,b.c".
-            j = InStr(1, titi(Ltoto), ".")
+            j = InStr(1, mots(Lligne), ".")
             If j <> 0 Then
-                Mid(titi(Ltoto), j) = ","
+                Mid(mots(Lligne), j) = ","
             End If
         Next
         w = Nothing
@@ -1898,53 +1898,53 @@ noErr:
 
     ''' <summary>
     ''' Same split as LectureGen, plus comment handling. A line starting with "'" is skipped and
-    ''' titi(1) is left as "'". Text after the first "'" is dropped. Up to 20 words fit in w.
+    ''' mots(1) is left as "'". Text after the first "'" is dropped. Up to 20 words fit in w.
     ''' </summary>
-    Private Sub Lecture_chaine(ByVal toto As String, ByRef titi() As String)
+    Private Sub Lecture_chaine(ByVal ligne As String, ByRef mots() As String)
 
         Dim w(20) As Integer
-        Dim Ltoto, wpos, j As Integer
+        Dim Lligne, wpos, j As Integer
         Dim str As String
 
-        toto = LCase(toto)
-        toto = Trim(toto)
+        ligne = LCase(ligne)
+        ligne = Trim(ligne)
 
-        titi(1) = Left(toto, 1)
+        mots(1) = Left(ligne, 1)
 
         'comment
-        If titi(1) = "'" Then GoTo noErr
+        If mots(1) = "'" Then GoTo noErr
         'traitement des commentaires
-        str = toto
+        str = ligne
         wpos = InStr(1, str, "'")
         If wpos <> 0 Then
             str = Left(str, wpos - 1)
-            toto = Trim(str)
+            ligne = Trim(str)
         End If
         '
-        Ltoto = Len(toto)
+        Lligne = Len(ligne)
 
         wpos = 0
         w(1) = 1
-        titi(1) = toto
+        mots(1) = ligne
 
         Do
             wpos = wpos + 1
-            j = InStr(1, titi(wpos), " ")
+            j = InStr(1, mots(wpos), " ")
             w(wpos) = j
-            str = titi(wpos)
+            str = mots(wpos)
             If j <> 0 Then
-                titi(wpos) = Left(str, j - 1)
-                titi(wpos + 1) = Right(str, Ltoto - j)
-                titi(wpos + 1) = Trim(titi(wpos + 1))
-                Ltoto = Len(titi(wpos + 1))
+                mots(wpos) = Left(str, j - 1)
+                mots(wpos + 1) = Right(str, Lligne - j)
+                mots(wpos + 1) = Trim(mots(wpos + 1))
+                Lligne = Len(mots(wpos + 1))
             End If
         Loop Until w(wpos) = 0
 
         'Echange des "."
-        For Ltoto = 0 To wpos
-            j = InStr(1, titi(Ltoto), ".")
+        For Lligne = 0 To wpos
+            j = InStr(1, mots(Lligne), ".")
             If j <> 0 Then
-                Mid(titi(Ltoto), j) = ","
+                Mid(mots(Lligne), j) = ","
             End If
         Next
 noErr:
@@ -1954,26 +1954,26 @@ noErr:
     ''' <summary>
     ''' Procédure de lecture des cellules de type double
     ''' </summary>
-    ''' <param name="toto">String: n° du nœud</param>
+    ''' <param name="texte">String: n° du nœud</param>
     ''' <remarks></remarks>
-    Public Sub Gestion_CelluleDbl(ByRef toto As String, ByRef Verif As Boolean)
-        ' Only checks that the cell text parses as a Double; the value is not kept. toto is ByRef,
+    Public Sub Gestion_CelluleDbl(ByRef texte As String, ByRef Verif As Boolean)
+        ' Only checks that the cell text parses as a Double; the value is not kept. texte is ByRef,
         ' so the caller's text comes back lowercased and trimmed, with '.' turned into ',' and
         ' every '-' removed: "-1.5" becomes "1,5". Verif is only ever set to False.
         Dim i As Integer = 0
         Dim valeur As Double
 
-        toto = LCase(toto)
-        toto = Trim(toto)
+        texte = LCase(texte)
+        texte = Trim(texte)
 
         'traitement des "."
-        toto = Replace(toto, ".", ",")
+        texte = Replace(texte, ".", ",")
         'traitement des "-"
-        toto = Replace(toto, "-", "")
+        texte = Replace(texte, "-", "")
 
         ' Double.TryParse uses the current culture and allows group separators, so "1,5" passes
         ' under both comma and dot cultures.
-        If Not Double.TryParse(toto, valeur) Then
+        If Not Double.TryParse(texte, valeur) Then
             Verif = False
         End If
 

@@ -321,27 +321,27 @@ Public Class frmSemelle
     End Sub
 
     ''' <summary>
-    ''' Splits a full path at the last backslash or slash. For example, "C:\Proj\Ex1.txt" gives toto =
-    ''' "Ex1.txt" and Racine = "C:\Proj\". A path with no separator leaves toto unchanged and Racine
+    ''' Splits a full path at the last backslash or slash. For example, "C:\Proj\Ex1.txt" gives chemin =
+    ''' "Ex1.txt" and Racine = "C:\Proj\". A path with no separator leaves chemin unchanged and Racine
     ''' empty. Verif is only ever set to False here, on an exception.
     ''' </summary>
-    Friend Shared Sub Lecture_chaine(ByRef toto As String, ByRef Racine As String, ByRef Verif As Boolean)
+    Friend Shared Sub Lecture_chaine(ByRef chemin As String, ByRef Racine As String, ByRef Verif As Boolean)
         Try
             Dim nc As Integer
             Dim bz As Integer
             Dim pos As Integer
             Dim Stot As String = String.Empty
-            toto = Trim(toto)
-            nc = Len(toto)
+            chemin = Trim(chemin)
+            nc = Len(chemin)
             bz = nc
-            pos = Math.Max(InStrRev(toto, "\"), InStrRev(toto, "/"))
+            pos = Math.Max(InStrRev(chemin, "\"), InStrRev(chemin, "/"))
             nc = nc - pos
-            Stot = toto
+            Stot = chemin
             bz = bz - nc
-            toto = Microsoft.VisualBasic.Right(toto, nc) 'nom du fichier
+            chemin = Microsoft.VisualBasic.Right(chemin, nc) 'nom du fichier
             Racine = Microsoft.VisualBasic.Left(Stot, bz) 'chemin d'accès
         Catch ex As Exception
-            MessageBox.Show("Erreur lors de la lecture du la chaine " & toto.ToString + System.Environment.NewLine + _
+            MessageBox.Show("Erreur lors de la lecture du la chaine " & chemin.ToString + System.Environment.NewLine + _
                              ex.Message + ex.StackTrace, _
                              "Module Lecture_Chaine", MessageBoxButtons.OK, _
                              MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
