@@ -61,9 +61,8 @@ Public Class frmDonnees
         Dim thick_pen As New Pen(Drawing.Color.Black, 2)    'semelle
         Dim mydashpen As New Pen(Drawing.Color.Red, 1)      'remplie
         Dim fin_pen As New Pen(Drawing.Color.LightGray, 1)  'pointillé
-        Dim RoadFont As New Font("Times New Roman", 8, FontStyle.Regular)
         '' ''Declare new font.
-        Dim myFont = RoadFont
+        Dim myFont As New Font("Times New Roman", 8, FontStyle.Regular)
         Dim myColor As Color = Color.FromArgb(160, 160, 160)
         Dim SemellColor As Color = Color.FromArgb(200, 200, 160)
         Dim myBrush As SolidBrush = New SolidBrush(myColor)
