@@ -662,23 +662,19 @@ Partial Module Affichage_Coffrage_Ferraillage
             If .XC2 = True Then msg1 += txt & "XC2"
             If .XC3 = True Then msg1 += txt & "XC3"
             If .XC4 = True Then msg1 += txt & "XC4"
-            If msg1 <> String.Empty Then txt = " - "
             '
             If .XD1 = True Then msg1 += txt & "XD1"
             If .XD2 = True Then msg1 += txt & "XD2"
             If .XD3 = True Then msg1 += txt & "XD3"
-            If msg1 <> String.Empty Then txt = " - "
             '
             If .XS1 = True Then msg1 += txt & "XS1"
             If .XS2 = True Then msg1 += txt & "XS2"
             If .XS3 = True Then msg1 += txt & "XS3"
-            If msg1 <> String.Empty Then txt = " - "
             '
             If .XF1 = True Then msg1 += txt & "XF1"
             If .XF2 = True Then msg1 += txt & "XF2"
             If .XF3 = True Then msg1 += txt & "XF3"
             If .XF4 = True Then msg1 += txt & "XF4"
-            If msg1 <> String.Empty Then txt = " - "
             '
             If .XA1 = True Then msg1 += txt & "XA1"
             If .XA2 = True Then msg1 += txt & "XA2"
