@@ -61,9 +61,8 @@ Public Class frmDonnees
         Dim thick_pen As New Pen(Drawing.Color.Black, 2)    'semelle
         Dim mydashpen As New Pen(Drawing.Color.Red, 1)      'remplie
         Dim fin_pen As New Pen(Drawing.Color.LightGray, 1)  'pointillé
-        Dim RoadFont As New Font("Times New Roman", 8, FontStyle.Regular)
         '' ''Declare new font.
-        Dim myFont = RoadFont
+        Dim myFont As New Font("Times New Roman", 8, FontStyle.Regular)
         Dim myColor As Color = Color.FromArgb(160, 160, 160)
         Dim SemellColor As Color = Color.FromArgb(200, 200, 160)
         Dim myBrush As SolidBrush = New SolidBrush(myColor)
@@ -86,6 +85,7 @@ Public Class frmDonnees
 
 
             txt = "ELEVATION suivant XOZ"
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 12, FontStyle.Regular)
             size = g.MeasureString(txt, myFont)
             txt_x = CType(L / 2 - size.Width / 2, Single)
@@ -104,20 +104,24 @@ Public Class frmDonnees
             coordY = CType(Hauteur - red * 0.6, Single)
             Dim depth = Hauteur - red * (h + 0.6)
             coordY = CType(coordY - 0.5 * depth, Single)
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 9, FontStyle.Regular)
             Dessin_Semelle_Elevation(g, myBrush_noir, myFont, coordX, coordY, red, 1)
 
 
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 12, FontStyle.Regular)
             txt = "ELEVATION suivant YOZ"
             size = g.MeasureString(txt, myFont)
             txt_x = CType(L + L / 2 - size.Width / 2, Single)
             g.DrawString(txt, myFont, myBrush_noir, txt_x - 0, cadreY)
             coordX = CType(L + L / 2 - red * 0.5 * .by, Single)
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 9, FontStyle.Regular)
             Dessin_Semelle_Elevation(g, myBrush_noir, myFont, coordX, coordY, red, 2)
 
             txt = "VUE EN PLAN"
+            myFont.Dispose()
             myFont = New Font("Times New Roman", 12, FontStyle.Regular)
             size = g.MeasureString(txt, myFont)
             coordX = CType(2 * L + L / 2 - size.Width / 2, Single)
@@ -134,6 +138,7 @@ Public Class frmDonnees
 
 
         End With
+        mypen.Dispose() : thick_pen.Dispose() : mydashpen.Dispose() : fin_pen.Dispose() : myFont.Dispose() : myBrush.Dispose() : myBrush_noir.Dispose()
 
 
     End Sub
@@ -355,6 +360,7 @@ Public Class frmDonnees
 
 
         End With ' Bx, By, H
+        mypen.Dispose() : thick_pen.Dispose()
 
     End Sub
 
@@ -432,6 +438,7 @@ Public Class frmDonnees
             End Select
 
         End With ''with
+        SemellColor.Dispose()
 
     End Sub
 

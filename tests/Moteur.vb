@@ -115,6 +115,15 @@ Public Class Moteur
     End Sub
 
     <Fact>
+    Public Sub Deux_pieux_semelle_poutre_semi_rigide_plafonne_L_sur_z_a_2_90()
+        ' Semelle poutre, lt = 1,85 < 3h: z = 0,9·(0,80 − 0,065 − 0,035) = 0,63, L/z = 2,94 ramené à
+        ' 2,90, soit λ = (2,90 − 1)/2 = 0,95.
+        Modele.Poser(2, 1)
+        Semel.SemelPoutre = True : Semel.h = 0.8 : Pieu.pieuLx = 1.85
+        Assert.Contains("le rapport L/z est égal à 2,90", Note())
+    End Sub
+
+    <Fact>
     Public Sub Deux_pieux_metre_compte_les_epingles_des_cadres_verticaux()
         ' HA10 (colonnes HA6 vide, HA8, HA10): 10 cadres × 4,04 + 10 × 3 épingles × 1,12 + 4 cadres
         ' à plat × 6,56 + 24 épingles transversales × 1,148 = 127,80 m (94,20 m sans les 30 épingles).
@@ -141,6 +150,14 @@ Public Class Moteur
         Dim t = Note()
         Assert.Contains("Effort par pieu (= 1,050 MN) < 1,10 MN", t)
         Assert.Matches("\d\d cadres HA10 avec espacement initial de \d,\d\d cm complété par \d\d espacements courants de 12,00 cm", t)
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_recommandations_hauteur_limite_basse_a_45_degres()
+        ' Hutile = h − 0,065 − 0,035 et tan 45° = 1: h = 0,90 − 0,45/4 + 0,065 + 0,035 = 0,8875 m.
+        Modele.Poser(2, 2)
+        Semel.h = 0.85
+        Assert.Contains("< 45°- hauteur limite basse de la semelle:  88,75 cm", Note())
     End Sub
 
     <Fact>

@@ -28,12 +28,16 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' smaller marks. Any other Support value leaves Ltheta and stheta at 0 and both pens
             ' at width 1.
             Case 1, 2
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 1)
                 penTrait = New Pen(Color.Black, 2)
                 Ltheta = 8
                 Ltrait = 10
                 stheta = 40
             Case 3
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 0.2)
                 penTrait = New Pen(Color.Black, 1)
                 Ltheta = 1
@@ -110,7 +114,7 @@ Partial Module Affichage_Coffrage_Ferraillage
                         'Dessin des barres à gauche de l'épingle
                         g.DrawEllipse(penFer, x1, y2 - 2 * Ltheta, Ltheta, Ltheta)
                         'Dessin des barres à droite de l'épingle
-                        g.DrawEllipse(penFer, x1 - Ltheta * 2, y2 - (2 * Ltheta), Ltheta, Ltheta)
+                        g.DrawEllipse(penFer, x2 - Ltheta, y2 - (2 * Ltheta), Ltheta, Ltheta)
                         ' Model 21 adds the pin body and its two hooks, while model 20 shows only
                         ' the bar sections.
                         If (General.Semel.Modele_Ferraillage_1pieu = 21) Then
@@ -276,6 +280,10 @@ Partial Module Affichage_Coffrage_Ferraillage
                     End If
                 End With
         End Select   '
+        Font.Dispose()
+        Brush.Dispose()
+        penFer.Dispose()
+        penTrait.Dispose()
     End Sub
 
 
@@ -304,12 +312,16 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' Same sizes per Support as in Dessin_Ferraillage_Eclatement, so marks match between
             ' the two drawings.
             Case 1, 2
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 1)
                 penTrait = New Pen(Color.Black, 2)
                 Ltheta = 8
                 Ltrait = 10
                 stheta = 40
             Case 3
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 0.2)
                 penTrait = New Pen(Color.Black, 1)
                 Ltheta = 1
@@ -395,6 +407,10 @@ Partial Module Affichage_Coffrage_Ferraillage
                 g.DrawEllipse(penFer, x1, y1, Ltheta, Ltheta)
             Next compteur1
         End With
+        Font.Dispose()
+        Brush.Dispose()
+        penFer.Dispose()
+        penTrait.Dispose()
     End Sub
 
     '****************************************************************************************************
@@ -422,12 +438,16 @@ Partial Module Affichage_Coffrage_Ferraillage
         Select Case Support
             ' Same sizes per Support as the other bar drawings, so marks match between them.
             Case 1, 2
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 1)
                 penTrait = New Pen(Color.Black, 2)
                 Ltheta = 8
                 Ltrait = 10
                 stheta = 40
             Case 3
+                penFer.Dispose()
+                penTrait.Dispose()
                 penFer = New Pen(Color.Black, 0.2)
                 penTrait = New Pen(Color.Black, 1)
                 Ltheta = 1
@@ -532,6 +552,10 @@ Partial Module Affichage_Coffrage_Ferraillage
             g.DrawEllipse(penFer, xt, yt, largeur_dessin, largeur_dessin)          ' ronds entourant la cote
             '
         End With
+        Font.Dispose()
+        Brush.Dispose()
+        penFer.Dispose()
+        penTrait.Dispose()
         '
     End Sub
 
@@ -563,13 +587,17 @@ Partial Module Affichage_Coffrage_Ferraillage
             ' Mathcad gets a 0.1 hairline, and any other Support value keeps the default pen from
             ' the declaration.
             Case 1
+                pen.Dispose()
                 pen = New Pen(Color.Black, 1)
             Case 2
+                pen.Dispose()
                 pen = New Pen(Color.Black, 1)
             Case 3
+                pen.Dispose()
                 pen = New Pen(Color.Black, 0.1)
         End Select
         '
+        Brush.Dispose()
         Brush = New SolidBrush(Color.Black)
         '
         '        
@@ -599,10 +627,13 @@ Partial Module Affichage_Coffrage_Ferraillage
         ' title font.
         Select Case Support
             Case 1
+                Font.Dispose()
                 Font = New Font("Times New Roman", 10, FontStyle.Regular)
             Case 2
+                Font.Dispose()
                 Font = New Font("Times New Roman", 10, FontStyle.Regular)
             Case 3
+                Font.Dispose()
                 Font = New Font("Times New Roman", 8, FontStyle.Regular)
         End Select
         '
@@ -795,6 +826,9 @@ Partial Module Affichage_Coffrage_Ferraillage
         '
         '     Ecriture des compléments et du tableau d'acier bidon
         Ecriture_complements_Dessin_Ndc(g, Support, Brush, Font, DimensionsTexte, origineX, Y)
+        Font.Dispose()
+        Brush.Dispose()
+        pen.Dispose()
     End Sub
 #End Region
 
