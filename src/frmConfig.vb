@@ -91,11 +91,10 @@ Public Class frmConfig
                     Verif = False
                 Else
                     ' A custom path equal to the default path is stored as mode 1, the default.
+                    Aff.msgData = LblData.Text
                     If LblData.Text = System.IO.Directory.GetCurrentDirectory().ToString & "\Data" Then
-                        Aff.msgData = LblData.Text
                         Aff.i_data = 1
                     Else
-                        Aff.msgData = LblData.Text
                         Aff.i_data = 2
                     End If
                 End If
@@ -110,11 +109,10 @@ Public Class frmConfig
                     MessageBox.Show("Erreur lors de la lecture du champ de texte concernant le répertoire des données.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Verif = False
                 Else
+                    Aff.msgResult = LblResult.Text
                     If LblResult.Text = System.IO.Directory.GetCurrentDirectory().ToString & "\Note_de_calcul" Then
-                        Aff.msgResult = LblResult.Text
                         Aff.i_result = 1
                     Else
-                        Aff.msgResult = LblResult.Text
                         Aff.i_result = 2
                     End If
                 End If
