@@ -148,15 +148,6 @@ Public Class frmEnvironnement
         Dim Ok As DialogResult                              'Réponse à la boite de message
         Dim Var As clsSemelle = General.Semel               'Variable temporaire d'accès aux données
 
-        '- Remise à zéro des classes d'exposition avant relecture
-        With General.Semel
-            .XC1 = False : .XC2 = False : .XC3 = False : .XC4 = False
-            .XD1 = False : .XD2 = False : .XD3 = False
-            .XS1 = False : .XS2 = False : .XS3 = False
-            .XF1 = False : .XF2 = False : .XF3 = False : .XF4 = False
-            .XA1 = False : .XA2 = False : .XA3 = False
-        End With
-
         '>>>> Dans le cas où l'utilisateur préfère garder définir une valeur d'enrobage
         If ChkbEnrobage.Checked = True Then
 
@@ -164,6 +155,12 @@ Public Class frmEnvironnement
             With Var
                 '- Déclaration et lecture de l'enrobage latéral
                 .Enrobage = True
+                '- Remise à zéro des classes d'exposition, que l'enrobage imposé remplace
+                .XC1 = False : .XC2 = False : .XC3 = False : .XC4 = False
+                .XD1 = False : .XD2 = False : .XD3 = False
+                .XS1 = False : .XS2 = False : .XS3 = False
+                .XF1 = False : .XF2 = False : .XF3 = False : .XF4 = False
+                .XA1 = False : .XA2 = False : .XA3 = False
                 ' Covers are typed in centimetres and stored in metres: 6.5 becomes 0.065. The
                 ' checks below compare in metres, and the messages convert back, times 1000 for mm
                 ' and times 100 for cm.
