@@ -570,10 +570,6 @@ Public Class frmGeom
                         Verif = False
                     End If
             End Select
-
-            If General.Poto.Defini = False Then
-                Verif = False
-            End If
         End With
 
         ' A blocking error shows only the error box. The warning box appears only when validation
