@@ -96,7 +96,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             rtf.WriteString("   ▪ Aire de la bielle  = " & Abielleg.ToString("#0.000") & " m² ")
             rtf.NewLine()
             rtf.WriteString("   ▪ Contrainte de compression dans la bielle σRd2 = " & σrdpielleg.ToString("#0.00") & " MPa ")
-            If σrdpielleg > σrdmaxNUD Then
+            If Not σrdpielleg <= σrdmaxNUD Then
                 rtf.WriteString("> σRdmax = " & σrdmaxNUD.ToString("#0.00") & " MPa  -- ")
                 rtf.Bold = True
                 rtf.WriteString("Non Satisfaisant")
@@ -148,7 +148,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             rtf.WriteString("   ▪ Aire de la bielle  = " & Abielled.ToString("#0.000") & " m² ")
             rtf.NewLine()
             rtf.WriteString("   ▪ Contrainte de compression dans la bielle σRd2 = " & σrdpielled.ToString("#0.00") & " MPa ")
-            If σrdpielled > σrdmaxNUD Then
+            If Not σrdpielled <= σrdmaxNUD Then
                 rtf.WriteString("> σRdmax = " & σrdmaxNUD.ToString("#0.00") & " MPa  -- ")
                 rtf.Bold = True
                 rtf.WriteString("Non Satisfaisant")
@@ -262,7 +262,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             rtf.WriteString("   ▪ Aire de la bielle  = " & Abielle.ToString("#0.000") & " m² ")
             rtf.NewLine()
             rtf.WriteString("   ▪ Contrainte de compression dans la bielle σRd2 = " & σrdpielle.ToString("#0.00") & " MPa ")
-            If σrdpielle > σrdmax Then
+            If Not σrdpielle <= σrdmax Then
                 rtf.WriteString("> σRdmax = " & σrdmax.ToString("#0.00") & " MPa  -- ")
                 rtf.Bold = True
                 rtf.WriteString("Non Satisfaisant")

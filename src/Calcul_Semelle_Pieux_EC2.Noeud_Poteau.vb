@@ -152,9 +152,10 @@ Partial Module Calcul_Semelle_Pieux_EC2
                 rtf.WriteString("   ▪ Aire de la facette S0 = " & AireFacetteS0.ToString("#0.000") & " m² (y0 = " & Y0.ToString("#0.000") & " m et b = " & GrandCôtéPoteau.ToString("#0.000") & " m).")
                 rtf.NewLine()
 
-                ' Reached only when the hydrostatic retry still exceeds σRdmax. y0 is then sized
-                ' to the limit, and the strut is checked with a shear term.
-                If σc0 > σRdmax Then
+                ' Reached only when the hydrostatic retry still exceeds σRdmax, or gives NaN (y
+                ' negative). y0 is then sized to the limit, and the strut is checked with a shear
+                ' term.
+                If Not σc0 <= σRdmax Then
                     rtf.WriteString("   ▪ Contrainte de compression sur la facette σc0 = " & σc0.ToString("#0.00") & " MPa > σRdmax = " & σRdmax.ToString("#0.00") & " Mpa sous état hydrostatique ")
                     rtf.Bold = True
                     rtf.WriteString("Non Satisfaisant")
@@ -225,7 +226,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     σRd2 = σx * (1 + (τxy ^ 2 / σx ^ 2))
                     rtf.WriteString("   ▪ Contrainte de compression dans la bielle σRd2 = " & σRd2.ToString("#0.00") & " MPa ")
 
-                    If σRd2 > σRdmax Then
+                    If Not σRd2 <= σRdmax Then
                         rtf.WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé) -- ")
                         rtf.Bold = True
                         rtf.WriteString("Non Satisfaisant")

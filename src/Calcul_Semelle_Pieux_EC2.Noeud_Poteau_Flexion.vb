@@ -48,7 +48,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim Ng(General.Aff.ELU), Mgx(General.Aff.ELU), Mgy(General.Aff.ELU) As Double
             Dim Ngs(General.Aff.ELScar), Mgxs(General.Aff.ELScar), Mgys(General.Aff.ELScar) As Double
             ' 0.025 MN/m³ is 25 kN/m³, so poids is in MN; h = 1.0, bx = 2.0 and by = 1.0 give 0.05
-            ' MN. Half of it goes to each side.
+            ' MN. It is added to N, so half of it goes to each side.
             Dim poids As Double = 0.025 * .h * .bx * .by
 
             For Each c As Combinaison In General.Combinaisons
@@ -63,18 +63,18 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         ' the force times h. Only Mgy is used further down.
                         Mgx(n) += ch.Mx * c.Pond + ch.Hy * c.Pond * Semel.h
                         Mgy(n) += ch.My * c.Pond + ch.Hx * c.Pond * Semel.h
-                        If .PoidsPropre = True Then
-                            ' The self-weight share is added once for each matching load of the
-                            ' combination, with the 1.35 ULS factor.
-                            Ng(n) += 1.35 * poids / 2
+                        If .PoidsPropre = True And c Is General.Combinaisons.Find(Function(x) x.Num = n And x.Type = c.Type) Then
+                            ' The self-weight is added once per combination, with its first load,
+                            ' with the 1.35 ULS factor.
+                            Ng(n) += 1.35 * poids
                         End If
                     End If
                     If c.Charge = ch.Num And c.Type = 3 Then
                         Ngs(n) += ch.N * c.Pond
                         Mgxs(n) += ch.Mx * c.Pond + ch.Hy * c.Pond * Semel.h
                         Mgys(n) += ch.My * c.Pond + ch.Hx * c.Pond * Semel.h
-                        If .PoidsPropre = True Then
-                            Ngs(n) += poids / 2
+                        If .PoidsPropre = True And c Is General.Combinaisons.Find(Function(x) x.Num = n And x.Type = c.Type) Then
+                            Ngs(n) += poids
                         End If
                     End If
                 Next
@@ -111,8 +111,8 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim S0d = Rd_max / (d * σRdmax)
             ' Y0 is the root of a quadratic in the facet depth. Example: d0 = 0.91, S0d = 0.16,
             ' pieuLx = 1.5 and b = 0.5 give radical = 0.8281 − 0.32 × 0.58 = 0.6425 and Y0d ≈
-            ' 0.108 m. A negative radical makes Sqrt return NaN, and every later comparison with
-            ' NaN is false, so no warning is raised.
+            ' 0.108 m. A negative radical (a cap too shallow for the reaction) makes Sqrt return
+            ' NaN; the checks are written Not σ <= σRdmax so that a NaN stress fails them.
             Dim radical = d0 ^ 2 - 2 * S0d * (Pieu.pieuLx / 2 - b / 2 + S0d / 2)
             Y0d = d0 - System.Math.Sqrt(radical)
             θd = Math.Atan(S0d / Y0d)
@@ -129,7 +129,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σRd2d = Fc2d / S2d
 
             'Message d'erreur
-            If Math.Round(σRd2d, 2) > Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
+            If Not Math.Round(σRd2d, 2) <= Math.Round(σRdmax, 2) Then 'égaux par construction (S0 = R / (d.σRdmax)): comparés tels qu'imprimés
                 Dim msg As String = String.Empty
                 msg = "Bielle droite sous poteau: Taux de compression σRd2  = " & σRd2d.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
                 General.Aff.msg_Avertiss.Add(msg)
@@ -154,7 +154,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σc0d = h0d / (d * Y0d)
 
             'Message d'erreur
-            If Math.Round(σc0d, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σc0d, 2) <= Math.Round(σRdmax, 2) Then
                 Dim msg As String = String.Empty
 
                 msg = "Bielle droite sous poteau: Taux de compression  σc0  = " & σc0d.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
@@ -192,7 +192,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σRd2g = Fc2g / S2g
 
             'Message d'erreur
-            If Math.Round(σRd2g, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σRd2g, 2) <= Math.Round(σRdmax, 2) Then
                 Dim msg As String = String.Empty
 
                 msg = "Bielle gauche sous poteau: Taux de compression σRd2  = " & σRd2g.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
@@ -211,7 +211,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             Dim σc0g = h0g / (d * Y0g)
 
             'Message d'erreur
-            If Math.Round(σc0g, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σc0g, 2) <= Math.Round(σRdmax, 2) Then
                 Dim msg As String = String.Empty
                 msg = "Bielle gauche sous poteau: Taux de compression  σc0  = " & σc0g.ToString("#0.00") & " > σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé)"
                 General.Aff.msg_Avertiss.Add(msg)
@@ -291,7 +291,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             ' Td receives h0d.
             Dim σc0d = Td / (b * y0d)
             .WriteString("        → Contrainte de compression sur la facette σc0 = " & σc0d.ToString("#0.00") & " MPa ")
-            If Math.Round(σc0d, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σc0d, 2) <= Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " Mpa   -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -313,7 +313,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .WriteString("        → Aire de la bielle - S2 :" & S2d.ToString("#0.000") & " m².")
             .NewLine()
             .WriteString("        → Contrainte de compression dans la bielle σRd2 = " & σRd2d.ToString("#0.00") & " MPa ")
-            If Math.Round(σRd2d, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σRd2d, 2) <= Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé) -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -350,7 +350,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .NewLine()
             Dim σc0g = Tg / (b * y0g)
             .WriteString("        → Contrainte de compression sur la facette σc0 = " & σc0g.ToString("#0.00") & " MPa ")
-            If Math.Round(σc0g, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σc0g, 2) <= Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " Mpa   -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -372,7 +372,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .WriteString("        → Aire de la bielle - S2 :" & S2g.ToString("#0.000") & " m².")
             .NewLine()
             .WriteString("        → Contrainte de compression dans la bielle σRd2 = " & σRd2g.ToString("#0.00") & " MPa ")
-            If Math.Round(σRd2g, 2) > Math.Round(σRdmax, 2) Then
+            If Not Math.Round(σRd2g, 2) <= Math.Round(σRdmax, 2) Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " MPa (taux de compression maximum autorisé) -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")
@@ -476,7 +476,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
             .WriteString("   ▪ Aire de la section moyenne = " & Aire_bielle.ToString("#0.000") & " m² (sous poteau S2 = " & S2.ToString("#0.000") & " m² et milieu de bielle S1 = " & S1.ToString("#0.000") & " m²).")
             .NewLine()
             .WriteString("   ▪ Contrainte de compression sur la facette σc0 = " & σc0.ToString("#0.00") & " Mpa ")
-            If σc0 > σRdmax Then
+            If Not σc0 <= σRdmax Then
                 .WriteString("> σRdmax = " & σRdmax.ToString("#0.00") & " Mpa (taux de compression maximum autorisé) -- ")
                 .Bold = True
                 .WriteString("Non Satisfaisant")

@@ -115,6 +115,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                                 As_eclateAct = (2 * .nAt + .nAt * Min(General.Semel.nepingleX, General.Semel.nepingleY)) * .Aire
                             End If
                             If General.Semel.stminCadreEclat > u / (.nAt - 1) Then
+                                b = True
                                 i += 1
                                 Exit While
                             ElseIf As_eclateAct > As_reparti Then
@@ -133,8 +134,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                             End If
                         End While
                         ' Covers the case where the spacing-driven count already gives enough
-                        ' area, so the inner loop never ran. Only an area strictly above
-                        ' As_reparti is recorded.
+                        ' area, so the inner loop never ran (b stays False only then, since a
+                        ' rejection also sets it). Only an area strictly above As_reparti is
+                        ' recorded.
                         If b = False Then
                             If As_eclateAct > As_reparti Then
                                 If As_eclateAct < As_min Then
@@ -146,12 +148,13 @@ Partial Module Calcul_Semelle_Pieux_EC2
                             End If
                         End If
                     End While
-                    ' The fallback takes Ø_Norm(3) with the count raised only to meet
+                    ' The fallback takes Ø_Norm(3) with the count raised from 2 only to meet
                     ' stMaxCadreEclat, so the reported area may stay below As_reparti.
                     If As_min <> 10000.0# Then
                         .nAt = ns_min
                         .ØHA = General.aci.Ø_Norm(i_min)
                     Else
+                        .nAt = 2
                         While u / (.nAt - 1) > General.Semel.stMaxCadreEclat
                             .nAt += 1
                         End While

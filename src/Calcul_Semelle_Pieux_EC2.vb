@@ -505,7 +505,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                     ' to 0, which the next line raises to 1.
                     .nAt = CInt(Math.Round(General.Semel.h / 0.3))
                     If .nAt < 1 Then .nAt = 1
-                    Arm_crit = (.nAt * .Aire) 'Aire() retourne l'aire de 2 brins. 
+                    Arm_crit = (2 * .nAt * .Aire) 'Aire() retourne l'aire d'un brin: 2 brins par cadre, comme ci-dessus. 
                     k = 1
                     ' Diameters Ø_Norm(2) to Ø_Norm(5) are tried in turn as k grows. When k
                     ' reaches 6 the search stops with a warning and HA20 (Ø_Norm(6)) is taken,
@@ -517,7 +517,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                             msg = "Armatures pour cadre anti-éclatement: le diamètre n'a pu être calculé. Il est pris HA20 pour pouvoir continuer le calcul."
                             General.Aff.msg_Avertiss.Add(msg)
                             .ØHA = General.aci.Ø_Norm(6)
-                            Arm_crit = .nAt * .Aire
+                            Arm_crit = 2 * .nAt * .Aire
                             Exit Do
                         End If
                         ' When aci.Ha_Tr(k) is False, index k is skipped and the previous diameter
@@ -525,7 +525,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         ' unchanged area.
                         If Not General.aci.Ha_Tr(k) Then Continue Do
                         .ØHA = General.aci.Ø_Norm(k)
-                        Arm_crit = .nAt * .Aire
+                        Arm_crit = 2 * .nAt * .Aire
                     Loop
                 End If
 

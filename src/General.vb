@@ -781,6 +781,19 @@ noErr:
                     titre_rdm = titre_rdm + " XC4"
                 End If
 
+                If .XF1 Then
+                    titre_rdm = titre_rdm + " XF1"
+                End If
+                If .XF2 Then
+                    titre_rdm = titre_rdm + " XF2"
+                End If
+                If .XF3 Then
+                    titre_rdm = titre_rdm + " XF3"
+                End If
+                If .XF4 Then
+                    titre_rdm = titre_rdm + " XF4"
+                End If
+
                 If .XA1 Then
                     titre_rdm = titre_rdm + " XA1"
                 End If
@@ -1807,11 +1820,13 @@ noErr:
                             "SVP, verifiez que le nom du fichier est correct, et que vouz avez " +
                             "la permission de lire ou d'écrire dans le répertoire indiqué." + Environment.NewLine +
                             Environment.NewLine + "Erreur: " + ex.Message, "Lecture des données", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Verif = False
         Finally
             If reader IsNot Nothing Then
                 reader.Close()
             End If
         End Try
+        If Verif = False Then Exit Sub
         'vérification que le répertoire indiqué contient les fichiers à charger
         'et le cas échéant, trouver quel répertoire doit contenir les fichiers à charger
 

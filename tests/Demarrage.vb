@@ -21,6 +21,31 @@ Public Module Dossier
     End Function
 End Module
 
+''' <summary>Répond comme l'utilisateur à chaque boîte de message qui s'ouvre, jusqu'à Dispose; garde
+''' leurs titres.</summary>
+Public Class Reponse
+    Implements IDisposable
+    Public ReadOnly Titres As New List(Of String)
+    Private ReadOnly R As DialogResult
+    Private WithEvents T As New Timer With {.Interval = 100}
+
+    Public Sub New(ByVal r As DialogResult)
+        Me.R = r
+        T.Start()
+    End Sub
+
+    Private Sub T_Tick(sender As Object, e As EventArgs) Handles T.Tick
+        For Each f In Application.OpenForms.OfType(Of Form)().Where(Function(x) x.Modal).ToList()
+            Titres.Add(f.Text)
+            f.DialogResult = R
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        T.Dispose()
+    End Sub
+End Class
+
 Public Class Demarrage
     <Fact>
     Public Sub Le_demarrage_cree_les_dossiers_et_le_fichier_ini_et_ouvre_les_donnees()

@@ -80,8 +80,11 @@ Public Class Moteur
 
     <Fact>
     Public Sub Un_pieu_bielle_tirant()
+        ' h = 0,80: 3 cadres de 2 brins; HA10 donne 3 × 2 × 0,785 = 4,71 cm² >= 4,44 cm².
         Modele.Poser(1, 1)
-        Assert.Contains("As = 4,44 cm²", Note())
+        Dim t = Note()
+        Assert.Contains("As = 4,44 cm²", t)
+        Assert.Contains("3 cadres HA10 pour une section totale de 4,71 cm²", t)
     End Sub
 
     <Fact>
@@ -98,6 +101,19 @@ Public Class Moteur
     Public Sub Un_pieu_semelle_sur_rocher_sans_passer_par_Ferraillage()
         Modele.Poser(1, 2)
         Assert.Contains("7 cadres HA8 pour une section totale de 7,04 cm²", Note())
+    End Sub
+
+    ' Cadres d'éclatement: sous G 1200 kN, HA8 atteint la section au pas où l'espacement passe sous le
+    ' minimum: il est rejeté et HA10 est essayé. Sous G 3000 kN aucun diamètre ne convient: HA12, le
+    ' nombre de cadres monté depuis 2 jusqu'à l'espacement maximal seulement.
+    <Theory>
+    <InlineData(1200, "5 cadres HA10 pour une section totale de 7,85 cm²")>
+    <InlineData(3000, "il est pris 4 cadres HA12")>
+    Public Sub Un_pieu_semelle_sur_rocher_cadres_d_eclatement(ByVal G_N As Double, ByVal attendu As String)
+        Modele.Poser(1, 2)
+        Semel.bx = 0.9 : Semel.by = 0.9
+        Semel.Chge(0).N = G_N / 1000 : Semel.Chge(1).N = G_N / 2000
+        Assert.Contains(attendu, Note() & String.Join(vbLf, Aff.msg_Avertiss))
     End Sub
 
     <Fact>
@@ -187,6 +203,31 @@ Public Class Moteur
     Public Sub Deux_pieux_poteau_flechi_bielles()
         Modele.Poser(2, 1, 150, 105)
         Assert.Contains("R max : 1,250 MN", Note())
+        ' Poids propre une fois par combinaison, ici faite de G seul: 1,35 × 0,065 / 2 de plus.
+        Modele.Poser(2, 1, 150, 105)
+        Semel.PoidsPropre = True
+        Combinaisons.RemoveAll(Function(c) c.Charge = 2)
+        Assert.Contains("R max : 0,831 MN", Note())
+    End Sub
+
+    <Fact>
+    Public Sub Deux_pieux_semelle_trop_mince_noeud_sous_poteau_non_satisfaisant()
+        ' h = 0,50: la facette S0 n'a pas de profondeur possible (racine d'un nombre négatif).
+        Modele.Poser(2, 1)
+        Semel.h = 0.5
+        Using New Reponse(DialogResult.Yes)
+            Assert.Contains("σRd2 = NaN MPa > σRdmax = 15,00 MPa (taux de compression maximum autorisé) -- Non Satisfaisant", Note())
+        End Using
+        ' Poteau fléchi: l'avertissement est donné; Non arrête le calcul.
+        Modele.Poser(2, 1, 150, 105)
+        Semel.h = 0.5
+        Dim Verif As Boolean = True
+        Aff.msg_Avertiss.Clear()
+        Using New Reponse(DialogResult.No)
+            Calcul_Semelle_Pieux_EC2.Calcul_Semelle_Sur_Pieux_Suivant_EC2(1, Verif, New To_Rtf.RtfAnsiTextWriter(New StringWriter, New Drawing.Font(Drawing.FontFamily.GenericSerif, 12)))
+        End Using
+        Assert.False(Verif)
+        Assert.StartsWith("Bielle droite sous poteau", Aff.msg_Avertiss(0))
     End Sub
 
     <Fact>

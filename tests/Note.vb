@@ -10,4 +10,11 @@ Public Class Note
         ' Les deux images insérées: le croquis de la géométrie et le plan de la semelle.
         Assert.Equal(2, Regex.Matches(texte, "\[image\]").Count)
     End Sub
+
+    <Fact>
+    Public Sub La_note_liste_une_classe_de_gel_seule()
+        Modele.Poser(2, 1)
+        Semel.XC2 = False : Semel.XF1 = True
+        Assert.Contains("Classement :  XF1" & vbLf, Modele.Note())
+    End Sub
 End Class
