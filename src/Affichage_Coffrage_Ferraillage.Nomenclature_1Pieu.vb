@@ -125,10 +125,12 @@ Partial Module Affichage_Coffrage_Ferraillage
 
 
             ' Rows are numbered by call order, and Nomenclature_Cadre picks its dimension labels
-            ' from that number. Skipping this row moves the stirrup row to number 2.
+            ' from that number. A skipped row keeps its number, so the stirrups stay row 3.
             If .LitInf_Y(0).nbar > 0 Then
                 msg1 = .LitInf_Y(0).nbar.ToString("#0") & " cadres HA" & (.LitInf_Y(0).ØHA * 1000).ToString("#0") & " x " & .LitInf_Y(0).Lacier1.ToString("#0.00")
                 Nomenclature_Cadre(g, oriX, oriY, L_col1, L_col2, L_col3, L_col4, H_lig1, H_Lig2, i_tot, Support, mypen, myBrush, myFont, msg1)
+            Else
+                i_tot = i_tot + 1
             End If
 
 

@@ -327,4 +327,11 @@ Public Class clsAcier
 
 #End Region
 
+    ''' <summary>
+    ''' Copie membre à membre, qui remet les valeurs d'avant une saisie refusée.
+    ''' </summary>
+    Public Function Copie() As clsAcier
+        Return CType(MemberwiseClone(), clsAcier)
+    End Function
+
 End Class

@@ -163,4 +163,11 @@ Public Class clsAffaire
     ''' <remarks></remarks>
     Public Property t0 As Integer
 
+    ''' <summary>
+    ''' Copie membre à membre, qui remet les valeurs d'avant une saisie refusée.
+    ''' </summary>
+    Public Function Copie() As clsAffaire
+        Return CType(MemberwiseClone(), clsAffaire)
+    End Function
+
 End Class

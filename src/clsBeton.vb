@@ -377,4 +377,11 @@ Public Class clsBeton
 
     Public Property Esp_AigVibrant As Double = 0.005
 
+    ''' <summary>
+    ''' Copie membre à membre, qui remet les valeurs d'avant une saisie refusée.
+    ''' </summary>
+    Public Function Copie() As clsBeton
+        Return CType(MemberwiseClone(), clsBeton)
+    End Function
+
 End Class

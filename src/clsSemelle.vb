@@ -238,4 +238,11 @@ Imports System.Xml.Serialization
     <XmlIgnore()> Property MetreDensite As Double = 0 'densite d'acier (kg/m3)
     <XmlIgnore()> Property MetrekgTotal As Double = 0 'poids total d'acier 
     <XmlIgnore()> Property MetreArmaTotal As Double = 0 'tx d'armature
+
+    ''' <summary>
+    ''' Copie membre à membre, qui remet les valeurs d'avant une saisie refusée.
+    ''' </summary>
+    Public Function Copie() As clsSemelle
+        Return CType(MemberwiseClone(), clsSemelle)
+    End Function
 End Class

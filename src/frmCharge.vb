@@ -921,6 +921,8 @@ Public Class frmCharge
 
         Dim r As Integer
 
+        ' A double click on a cell selects no whole row: there is nothing to delete.
+        If DgvComb.SelectedRows.Count = 0 Then Exit Sub
         r = DgvComb.SelectedRows(0).Index
 
         'suppression de la combinaison dans le tableau de combinaison
@@ -1007,7 +1009,7 @@ Public Class frmCharge
 
         ' RemoveAll returns 0 only for a combination with no stored rows. The view steps back only
         ' when that combination is also the last, as after Ajouter. When rows were removed, the
-        ' display is left unchanged.
+        ' grid is emptied, so that no later reading stores them again.
         If l = 0 And i = j Then
             i = i - 1
             LblComb.Text = i.ToString
@@ -1017,6 +1019,9 @@ Public Class frmCharge
             Affichage_Comb(i)
 
             BtnPlusComb.Visible = False
+        ElseIf l > 0 Then
+            DgvComb.Rows.Clear()
+            DgvComb.RowCount = 1
         End If
 
     End Sub

@@ -98,10 +98,11 @@ Public Class frmDonnees
                 red = red * 0.99
                 coordX = CType(L / 2 - red * 0.5 * .bx, Single)
             Loop
-            ' The two steps give oriY = Hauteur/2 + red * (h/2 - 0.3), the underside of the
-            ' footing. Both elevations share it. With Hauteur = 458, red = 118.2 and h = 3.1 this
-            ' is about 376.7 px.
-            coordY = CType(Hauteur - red * 0.6, Single)
+            ' h - .h - Poto.amorce is the 0.6 m of margins plus the pile or barrette stub, so the
+            ' two steps give oriY = Hauteur/2 + red * (h/2 - 0.3 - stub), the underside of the
+            ' footing. Both elevations share it. With Hauteur = 458, red = 118.2, h = 3.1 and a
+            ' 1.0 m stub this is about 258.6 px.
+            coordY = CType(Hauteur - red * (h - .h - Poto.amorce), Single)
             Dim depth = Hauteur - red * (h + 0.6)
             coordY = CType(coordY - 0.5 * depth, Single)
             myFont.Dispose()

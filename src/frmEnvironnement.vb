@@ -29,12 +29,13 @@ Public Class frmEnvironnement
 
         '- Déclaration des variables locales
         Dim Verif As Boolean = True             'Booléen pour la vérification des données d'entrées
+        Dim Semel0 As clsSemelle = General.Semel.Copie(), Aff0 As clsAffaire = General.Aff.Copie()
 
         '- Lance le contrôle de l'entrée des données
         Lecture(Verif)                          'Permet la lecture et la vérification de la saisie
-        ' Lecture writes into General.Semel and General.Aff as it reads. Fields read before a
-        ' failing check keep their new values even though the dialog stays open.
-        If Verif = False Then Exit Sub          'Erreurs de saisie, on reste dans la fenêtre
+        ' Lecture writes into General.Semel and General.Aff as it reads. On a failing check the
+        ' copies taken before it are put back, so that Annuler leaves the data unchanged.
+        If Verif = False Then General.Semel = Semel0 : General.Aff = Aff0 : Exit Sub 'Erreurs de saisie, on reste dans la fenêtre
         ' Dispose releases the form and its controls at once, so nothing on this form may be
         ' touched after this line.
         Me.Dispose()                            'Libère la mémoire de la fenêtre

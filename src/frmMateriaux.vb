@@ -13,9 +13,13 @@ Public Class frmMateriaux
     ''' </summary>
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         Dim verif As Boolean
+        Dim bet0 As clsBeton = General.bet.Copie(), aci0 As clsAcier = General.aci.Copie()
         verif = True
         Lecture(verif)
         If verif = False Then
+            ' Lecture has written the fields checked before the error: the data is put back as
+            ' it was, so that Annuler leaves it unchanged.
+            General.bet = bet0 : General.aci = aci0
             MessageBox.Show("Erreur d'entrée de données")
         Else
             Me.Dispose()
@@ -26,7 +30,7 @@ Public Class frmMateriaux
     ''' <summary>
     ''' Verif is only ever set to False here, so the caller must pass True. Each field is written as
     ''' soon as it passes its check, so when Verif comes back False, General.bet and General.aci may
-    ''' already hold some of the new values.
+    ''' already hold some of the new values, and the caller puts back its copies.
     ''' </summary>
     Private Sub Lecture(ByRef Verif As Boolean)
         With General.bet

@@ -284,7 +284,7 @@ Public Class frmSemelle
                     Lecture_chaine(T1, T2, vrf)
                     If vrf = True Then
                         DeSerializeData(T2, vrf)
-                        Me.Text = "Semelle sur pieux en béton armé : [" & T1 & " ]"
+                        If vrf = True Then Me.Text = "Semelle sur pieux en béton armé : [" & T1 & " ]" Else Me.Text = "Semelle sur pieux en béton armé : [ aucun fichier de données ]"
                         Affichage_Donnees()
                     Else
                         If Semel.Defini = False Then
@@ -426,8 +426,8 @@ Public Class frmSemelle
                 Case 0
                     Exit Sub
                 Case 1
-                    'Imprime le dessin  sur l'imprimante par défaut
-                    frmDessin.pdoc.Print()
+                    'Le dessin est imprimé une fois, sur l'imprimante choisie dans la boîte de dialogue
+                    PrintDialog1.Document = frmDessin.pdoc
                     'Afficher la boîte de dialogue pour la console frmDessin.
                     If (PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                         'Imprimer le dessin selon les options choisies dans la boîte de dialogue.
@@ -990,14 +990,14 @@ Public Class frmSemelle
                             ' The depth d must reach half the pile spacing less a quarter of the
                             ' column width. Example: pieuLx = 1.80, px = 0.40 and enrInf = 0.05
                             ' give 0.90 - 0.10 = 0.80, so dm = 0.80 + 0.05 + 0.01 = 0.86. This
-                            ' check adds text but changes neither nbv nor Verif, so its message is
-                            ' shown only when another check has counted an issue.
+                            ' check is a warning: it counts in nbv and leaves Verif unchanged.
                             If d < Pieu.pieuLx / 2 - Poto.px / 4 Then
                                 dm = Pieu.pieuLx / 2 - Poto.px / 4 + .enrInf + 0.01
                                 ' Both heights are multiplied by 100 before formatting, so h =
                                 ' 0.86 is printed as 86.00.
                                 messg = messg + "La hauteur de la semelle n'est pas compatible avec la méthode des Recommandations Professionnelles." + System.Environment.NewLine + _
                                         "La hauteur de la semelle renseignée est de " + (.h * 100).ToString("#0.00") + " cm, elle devrait être au minimum de " + (dm * 100).ToString("#0.00") + " cm." + System.Environment.NewLine
+                                nbv = nbv + 1
                             End If
                         ' Slenderness is the pile spacing over a lever arm of 0.9·h. Example:
                         ' pieuLx = 1.80 and h = 1.00 give 1.80 / 0.90 = 2.0, which is accepted. h
@@ -1209,9 +1209,10 @@ Public Class frmSemelle
             '------------------------------------------------------------------------------
             If bet.fck <= 16 Then
                 ' An fck at or below 16 always warns, whatever the class. Otherwise the ElseIf
-                ' chain stops at the first true flag in the order XC1 (20 MPa), XC2 (25 MPa), then
-                ' the group that needs 30 MPa. A footing flagged both XC1 and XD1 is therefore
-                ' held to 20 MPa. All of these are warnings only and leave Verif unchanged.
+                ' chain stops at the first true flag in the order XC1 (20 MPa), XC2 (25 MPa), the
+                ' group that needs 35 MPa, then the one that needs 30 MPa. A footing flagged both
+                ' XC1 and XD1 is therefore held to 20 MPa. All of these are warnings only and leave
+                ' Verif unchanged.
                 messg = messg + "La résistance caractéristique du béton n'est pas adaptée à la classe d'exposition de la semelle." + System.Environment.NewLine + _
                                 " Il est quand même procédé au calcul mais un avertissement figurera dans la note de calcul." + System.Environment.NewLine
                 nbv = nbv + 1
@@ -1232,6 +1233,13 @@ Public Class frmSemelle
 
                 End If
 
+            ElseIf .XD3 = True Or .XS2 = True Or .XS3 = True Or .XA3 = True Then
+                '35 MPa minimum
+                If bet.fck < 35 Then
+                    messg = messg + "La résistance caractéristique du béton n'est pas adaptée à la classe d'exposition de la semelle. Elle doit être égale ou supérieure à 35 MPa." + System.Environment.NewLine + _
+                            "Il est quand même procédé au calcul mais un avertissement figurera dans la note de calcul." + System.Environment.NewLine
+                    nbv = nbv + 1
+                End If
             ElseIf .XC3 = True Or _
                .XC4 = True Or _
                .XD1 = True Or _
@@ -1251,13 +1259,6 @@ Public Class frmSemelle
                             " Il est quand même procédé au calcul mais un avertissement figurera dans la note de calcul." + System.Environment.NewLine
                     nbv = nbv + 1
 
-                End If
-            ElseIf .XD3 = True Or .XS2 = True Or .XS3 = True Or .XA3 = True Then
-                '35 MPa minimum
-                If bet.fck < 35 Then
-                    messg = messg + "La résistance caractéristique du béton n'est pas adaptée à la classe d'exposition de la semelle. Elle doit être égale ou supérieure à 35 MPa." + System.Environment.NewLine + _
-                            "Il est quand même procédé au calcul mais un avertissement figurera dans la note de calcul." + System.Environment.NewLine
-                    nbv = nbv + 1
                 End If
             End If
 

@@ -48,6 +48,21 @@ Public Class ChargeCombinaisons
     End Sub
 
     <Fact>
+    Public Sub Supprimer_la_combinaison_affichee_la_vide_aussi_a_l_ecran()
+        Dim f = Formulaire(New Object() {1, "Permanente", 500, 0, 0, 0, 0, 0},
+                           New Object() {2, "Exploitation Catégorie A", 200, 0, 0, 0, 0, 0})
+        ' Double clic sur une cellule: aucune ligne entière choisie, rien n'est supprimé.
+        f.DgvComb.ClearSelection()
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DgvComb, {EventArgs.Empty})
+        Assert.Equal(4, Combinaisons.Count)
+        f.BtnCombSupprimer.PerformClick()
+        ' Passer à la suivante relit le tableau affiché: la combinaison 1 ne revient pas.
+        f.BtnPlusComb.PerformClick()
+        Assert.Equal({"2 3 1 1.00", "2 3 2 1.00"}, Liste())
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Vent_avec_exploitation_E_G_H_prend_un_psi0_par_categorie()
         Dim f = Formulaire(New Object() {1, "Permanente", 500, 0, 0, 0, 0, 0},
                            New Object() {2, "Exploitation Catégorie E", 100, 0, 0, 0, 0, 0},

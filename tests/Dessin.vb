@@ -24,4 +24,21 @@ Public Class Dessin
             Assert.True(noirs > 100)
         End Using
     End Sub
+
+    ' La vue des données (frmDonnees) place la semelle au-dessus de l'amorce des pieux: avec 1 m
+    ' d'amorce, les pieux s'arrêtent dans la marge du bas au lieu de sortir de l'image.
+    <Fact>
+    Public Sub La_vue_des_donnees_montre_les_pieux_avec_leur_amorce()
+        Modele.Poser(2, 1)
+        Pieu.amorce = 1.0
+        Dim profondeur = 0.3 + Poto.amorce + Semel.h + Pieu.amorce + 0.3
+        Using bmp As New Drawing.Bitmap(900, 400), g = Drawing.Graphics.FromImage(bmp), d As New frmDonnees
+            d.Affichage_Dessin_Geometrie(g, 1, 900, 400, 400 * 0.8 / profondeur, profondeur)
+            For x = 0 To 599
+                For y = 370 To 399
+                    Assert.True(bmp.GetPixel(x, y).R > 100, "trait en " & x & ", " & y)
+                Next
+            Next
+        End Using
+    End Sub
 End Class

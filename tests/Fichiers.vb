@@ -32,6 +32,17 @@ Public Class Fichiers
     End Sub
 
     <Fact>
+    Public Sub Ouvrir_un_index_illisible_ne_charge_rien()
+        Dim chemin = Dossier.Vide()
+        Aff.FileName = chemin & "/absent.txt"
+        Dim vrf As Boolean = True
+        Using New Reponse(DialogResult.OK)
+            DeSerializeData(chemin & "/", vrf)
+        End Using
+        Assert.False(vrf)
+    End Sub
+
+    <Fact>
     Public Sub Nouveau_apres_un_calcul_redessine_les_donnees()
         Modele.Poser(2, 1)
         Dim f = Dossier.Demarrer()

@@ -37,6 +37,59 @@ Public Class Formulaires
     End Sub
 
     <Fact>
+    Public Sub Materiaux_annule_apres_une_erreur_ne_change_rien()
+        Dim f = Dossier.Demarrer()
+        Dim fck = bet.fck
+        f.mnuMateriaux.Enabled = True
+        f.mnuMateriaux.PerformClick()
+        Dim m = Application.OpenForms.OfType(Of frmMateriaux)().Single()
+        m.CbBeton.SelectedIndex = 4
+        m.TxtGba.Text = ""
+        Using New Reponse(DialogResult.OK)
+            m.BtnOK.PerformClick()
+        End Using
+        m.BtnAnnuler.PerformClick()
+        Assert.Equal(fck, bet.fck)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Modelisation_annulee_apres_une_erreur_ne_change_rien()
+        Modele.Poser(2, 1)
+        Dim f = Dossier.Demarrer()
+        f.mnuModelisation.Enabled = True
+        f.mnuModelisation.PerformClick()
+        Dim e = Application.OpenForms.OfType(Of frmEnvironnement)().Single()
+        e.RbtnMethode2.Checked = True
+        e.CbDuree.SelectedIndex = -1
+        Using New Reponse(DialogResult.OK)
+            e.BtnOK.PerformClick()
+        End Using
+        e.BtnAnnuler.PerformClick()
+        Assert.Equal({1, 2}, {Semel.Methode_de_Calcul, Aff.Duree})
+        f.Dispose()
+    End Sub
+
+    ' Calcul: les avertissements de cohérence sont montrés avant le calcul; Non l'arrête. XD3 demande
+    ' 35 MPa; en méthode 2 (RP), h = 80 cm est sous la hauteur demandée.
+    <Theory>
+    <InlineData(1, 1.0, True)>
+    <InlineData(2, 0.8, False)>
+    Public Sub Calcul_avertit_avant_de_calculer(ByVal methode As Integer, ByVal h As Double, ByVal XD3 As Boolean)
+        Modele.Poser(2, methode)
+        Dim f = Dossier.Demarrer()
+        Semel.h = h
+        If XD3 Then Semel.XC2 = False : Semel.XD3 = True : bet.fck = 30
+        f.mnuCalcul.Enabled = True
+        Using r As New Reponse(DialogResult.No)
+            f.mnuCalcul.PerformClick()
+            Assert.Contains("Vérification cohérence données", r.Titres)
+        End Using
+        Assert.False(f.mnuRésultats.Enabled)
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Modelisation_ferme_le_dessin_du_dernier_calcul()
         Modele.Poser(2, 1)
         Dim f = Dossier.Demarrer()
