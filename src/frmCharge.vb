@@ -1020,6 +1020,7 @@ Public Class frmCharge
 
             BtnPlusComb.Visible = False
         ElseIf l > 0 Then
+            DgvComb.CurrentCell = Nothing
             DgvComb.Rows.Clear()
             DgvComb.RowCount = 1
         End If
