@@ -53,6 +53,8 @@ Partial Module Calcul_Semelle_Pieux_EC2
 
             For Each c As Combinaison In General.Combinaisons
                 Dim n = c.Num
+                ' The self-weight goes with the first load of each combination only.
+                Dim premiere = c Is General.Combinaisons.Find(Function(x) x.Num = n And x.Type = c.Type)
                 For Each ch As Charge In Semel.Chge
                     ' Type 1 combinations feed the ULS arrays and Type 3 combinations feed the
                     ' characteristic SLS arrays; other types are ignored. c.Num must stay within
@@ -63,9 +65,9 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         ' the force times h. Only Mgy is used further down.
                         Mgx(n) += ch.Mx * c.Pond + ch.Hy * c.Pond * Semel.h
                         Mgy(n) += ch.My * c.Pond + ch.Hx * c.Pond * Semel.h
-                        If .PoidsPropre = True And c Is General.Combinaisons.Find(Function(x) x.Num = n And x.Type = c.Type) Then
-                            ' The self-weight is added once per combination, with its first load,
-                            ' with the 1.35 ULS factor.
+                        If .PoidsPropre = True And premiere Then
+                            ' The self-weight is added once per combination, with the 1.35 ULS
+                            ' factor.
                             Ng(n) += 1.35 * poids
                         End If
                     End If
@@ -73,7 +75,7 @@ Partial Module Calcul_Semelle_Pieux_EC2
                         Ngs(n) += ch.N * c.Pond
                         Mgxs(n) += ch.Mx * c.Pond + ch.Hy * c.Pond * Semel.h
                         Mgys(n) += ch.My * c.Pond + ch.Hx * c.Pond * Semel.h
-                        If .PoidsPropre = True And c Is General.Combinaisons.Find(Function(x) x.Num = n And x.Type = c.Type) Then
+                        If .PoidsPropre = True And premiere Then
                             Ngs(n) += poids
                         End If
                     End If
